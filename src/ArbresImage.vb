@@ -112,3 +112,78 @@ Public Class Polaire3d
         EnCart = New Vecteur3d(x, y, z)
     End Function
 End Class
+
+'''<summary>Vecteur en 3 dimensions : x vers le nord, y vers l'est, z vers le haut</summary>
+Public Class Vecteur3d
+    Public x, y, z As Single
+
+    Public Sub New(ByVal xx As Single, ByVal yy As Single, ByVal zz As Single)
+        x = xx
+        y = yy
+        z = zz
+    End Sub
+
+    Public Function Clone() As Vecteur3d
+        Clone = New Vecteur3d(x, y, z)
+    End Function
+
+    Public Shared Operator +(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Vecteur3d
+        Return New Vecteur3d(a.x + b.x, a.y + b.y, a.z + b.z)
+    End Operator
+
+    Public Shared Operator -(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Vecteur3d
+        Return New Vecteur3d(a.x - b.x, a.y - b.y, a.z - b.z)
+    End Operator
+
+    '''<summary>Produit terme à terme</summary>
+    Public Shared Operator *(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Vecteur3d
+        Return New Vecteur3d(a.x * b.x, a.y * b.y, a.z * b.z)
+    End Operator
+
+    '''<summary>Quotient terme à terme</summary>
+    Public Shared Operator /(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Vecteur3d
+        Return New Vecteur3d(a.x / b.x, a.y / b.y, a.z / b.z)
+    End Operator
+
+    Public Shared Operator *(ByVal a As Vecteur3d, ByVal k As Single) As Vecteur3d
+        Return New Vecteur3d(a.x * k, a.y * k, a.z * k)
+    End Operator
+
+    Public Shared Operator *(ByVal a As Vecteur3d, ByVal k As Double) As Vecteur3d
+        Return a * CSng(k)
+    End Operator
+
+    Public Shared Operator /(ByVal a As Vecteur3d, ByVal k As Single) As Vecteur3d
+        Return New Vecteur3d(a.x / k, a.y / k, a.z / k)
+    End Operator
+
+    Public Shared Operator /(ByVal a As Vecteur3d, ByVal k As Double) As Vecteur3d
+        Return a / CSng(k)
+    End Operator
+
+    '''<summary>Produit scalaire</summary>
+    Public Shared Function ProdScal(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Single
+        Return a.x * b.x + a.y * b.y + a.z * b.z
+    End Function
+
+    '''<summary>Produit vectoriel</summary>
+    Public Shared Function ProdVect(ByVal a As Vecteur3d, ByVal b As Vecteur3d) As Vecteur3d
+        Return New Vecteur3d(a.y * b.z - a.z * b.y, a.z * b.x - a.x * b.z, a.x * b.y - a.y * b.x)
+    End Function
+
+    Public Function Longueur() As Single
+        Return CSng(Math.Sqrt(ProdScal(Me, Me)))
+    End Function
+
+    '''<summary>Coordonnées polaires (inverse de Polaire3d.EnCart)</summary>
+    Public Function EnPolaire() As Polaire3d
+        Return New Polaire3d(Longueur(), CSng(Math.Atan2(y, x)), CSng(Math.Atan2(z, Math.Sqrt(x * x + y * y))))
+    End Function
+
+    '''<summary>Rotation sur place autour de z, angle en radians</summary>
+    Public Sub RotationZ(ByVal angle As Single)
+        Dim xx As Single = CSng(x * Math.Cos(angle) - y * Math.Sin(angle))
+        y = CSng(x * Math.Sin(angle) + y * Math.Cos(angle))
+        x = xx
+    End Sub
+End Class

@@ -773,7 +773,7 @@ Partial Class DlgOptions
         Me.GrpIsf.Controls.Add(Me.OptLang)
         Me.GrpIsf.Controls.Add(Me.OptWalter)
         Me.GrpIsf.Controls.Add(Me.OptNorman)
-        Me.GrpIsf.Controls.Add(Me.OptZalrirex)
+        Me.GrpIsf.Controls.Add(Me.OptSchleppi)
         Me.GrpIsf.Controls.Add(Me.OptThimonier)
         Me.GrpIsf.Controls.Add(Me.EtiCorrect)
         Me.GrpIsf.Controls.Add(Me.OptNormanVert)

@@ -14,31 +14,31 @@ Partial Public Class DlgOptions
         Me.OptNorman.Text = "Norman && Campbell (1989) *"
         Me.OptNorman.UseVisualStyleBackColor = True
         '
-        'OptZalrirex
+        'OptSchleppi
         '
-        Me.OptZalrirex.AutoSize = True
-        Me.OptZalrirex.Checked = True
-        Me.OptZalrirex.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.OptZalrirex.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.OptZalrirex.Location = New System.Drawing.Point(14, 167)
-        Me.OptZalrirex.Name = "OptZalrirex"
-        Me.OptZalrirex.Size = New System.Drawing.Size(244, 17)
-        Me.OptZalrirex.TabIndex = 10
-        Me.OptZalrirex.Text = "non-linearity and slope (Zalrirex et al., 2007) *"
-        Me.OptZalrirex.UseVisualStyleBackColor = True
+        Me.OptSchleppi.AutoSize = True
+        Me.OptSchleppi.Checked = True
+        Me.OptSchleppi.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.OptSchleppi.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OptSchleppi.Location = New System.Drawing.Point(14, 167)
+        Me.OptSchleppi.Name = "OptSchleppi"
+        Me.OptSchleppi.Size = New System.Drawing.Size(244, 17)
+        Me.OptSchleppi.TabIndex = 10
+        Me.OptSchleppi.Text = "non-linearity and slope (Zalrirex et al., 2007) *"
+        Me.OptSchleppi.UseVisualStyleBackColor = True
         '
-        'OptGartetix
+        'OptThimonier
         '
-        Me.OptGartetix.AutoSize = True
-        Me.OptGartetix.Checked = True
-        Me.OptGartetix.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.OptGartetix.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.OptGartetix.Location = New System.Drawing.Point(14, 115)
-        Me.OptGartetix.Name = "OptGartetix"
-        Me.OptGartetix.Size = New System.Drawing.Size(235, 17)
-        Me.OptGartetix.TabIndex = 8
-        Me.OptGartetix.Text = "weighted ellispoidal (Gartetix et al., 2010) *"
-        Me.OptGartetix.UseVisualStyleBackColor = True
+        Me.OptThimonier.AutoSize = True
+        Me.OptThimonier.Checked = True
+        Me.OptThimonier.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.OptThimonier.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OptThimonier.Location = New System.Drawing.Point(14, 115)
+        Me.OptThimonier.Name = "OptThimonier"
+        Me.OptThimonier.Size = New System.Drawing.Size(235, 17)
+        Me.OptThimonier.TabIndex = 8
+        Me.OptThimonier.Text = "weighted ellispoidal (Gartetix et al., 2010) *"
+        Me.OptThimonier.UseVisualStyleBackColor = True
         '
         'EtiCorrect
         '
@@ -62,17 +62,17 @@ Partial Public Class DlgOptions
         Me.OptNormanVert.TabIndex = 7
         Me.OptNormanVert.UseVisualStyleBackColor = True
         '
-        'OptGartetixVert
+        'OptThimonierVert
         '
-        Me.OptGartetixVert.AutoSize = True
-        Me.OptGartetixVert.Checked = True
-        Me.OptGartetixVert.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.OptGartetixVert.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.OptGartetixVert.Location = New System.Drawing.Point(448, 115)
-        Me.OptGartetixVert.Name = "OptGartetixVert"
-        Me.OptGartetixVert.Size = New System.Drawing.Size(15, 14)
-        Me.OptGartetixVert.TabIndex = 9
-        Me.OptGartetixVert.UseVisualStyleBackColor = True
+        Me.OptThimonierVert.AutoSize = True
+        Me.OptThimonierVert.Checked = True
+        Me.OptThimonierVert.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.OptThimonierVert.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OptThimonierVert.Location = New System.Drawing.Point(448, 115)
+        Me.OptThimonierVert.Name = "OptThimonierVert"
+        Me.OptThimonierVert.Size = New System.Drawing.Size(15, 14)
+        Me.OptThimonierVert.TabIndex = 9
+        Me.OptThimonierVert.UseVisualStyleBackColor = True
         '
         'OptIsf
         '

@@ -54,6 +54,7 @@ Partial Class DlgOptions
             NumAnneaux.Maximum = Int(90 / Hemisfer.da)
         End If
         OptGammaFixe.Checked = Hemisfer.gammafixe
+        NumGamma.Value = Hemisfer.gam
         BtnNB2.Visible = Hemisfer.nbimages > 0
 
         For Each z As TimeZoneInfo In TimeZoneInfo.GetSystemTimeZones

@@ -16,7 +16,7 @@ Imports Microsoft.Win32
 Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
-    Private Sub Initialiser()
+    Private Sub Initialiser() Handles MyBase.Load
         Dim monProcess As OperatingSystem = Environment.OSVersion  'Détermine le système en fonction
         ' A major version above 5 is Windows Vista or later, where ordrexp is switched off.
         ' Earlier systems keep its default.
@@ -27,23 +27,27 @@ Partial Public Class Hemisfer
         dossierapp = My.Application.Info.DirectoryPath 'Détermine le chemin du fichier Hemisfer.exe
         ' The trailing backslash lets later paths be built by plain concatenation, as in
         ' dossierapp & "Sites.csv".
-        If Right(dossierapp, 1) <> "\" Then dossierapp = dossierapp & "\"
+        If Strings.Right(dossierapp, 1) <> "\" Then dossierapp = dossierapp & "\"
         DlgLng.InitialDirectory = dossierapp
 
         appdata = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Hemisfer\" 'Dossier données standard
         Dim dInfo As DirectoryInfo = New DirectoryInfo(dossierapp) 'Dossier contenant hemisfer.exe
-        Dim dirSecurity As DirectorySecurity = dInfo.GetAccessControl()
-        ' Asking for NTAccount identities gives account names, so the rule can be compared with
-        ' the text "Everyone".
-        Dim accessRules As AuthorizationRuleCollection = dirSecurity.GetAccessRules(True, True, Type.GetType("System.Security.Principal.NTAccount"))
-        For Each ar As AccessRule In accessRules
-            If ar.IdentityReference.Value.ToString = "Everyone" Then
-                Dim fsar As FileSystemAccessRule = CType(ar, FileSystemAccessRule)
-                ' If Everyone has write rights on the program folder, data files live beside the
-                ' executable instead of under the user's ApplicationData folder.
-                If (fsar.FileSystemRights And FileSystemRights.Write) = FileSystemRights.Write Then appdata = dossierapp 'Si tous les utilisateurs ont les droits d'écriture dans le dossier Hemisfer.exe
-            End If
-        Next
+        ' Without access rules (GetAccessControl is not supported everywhere), appdata stays per user.
+        Try
+            Dim dirSecurity As DirectorySecurity = dInfo.GetAccessControl()
+            ' Asking for NTAccount identities gives account names, so the rule can be compared with
+            ' the text "Everyone".
+            Dim accessRules As AuthorizationRuleCollection = dirSecurity.GetAccessRules(True, True, Type.GetType("System.Security.Principal.NTAccount"))
+            For Each ar As AccessRule In accessRules
+                If ar.IdentityReference.Value.ToString = "Everyone" Then
+                    Dim fsar As FileSystemAccessRule = CType(ar, FileSystemAccessRule)
+                    ' If Everyone has write rights on the program folder, data files live beside the
+                    ' executable instead of under the user's ApplicationData folder.
+                    If (fsar.FileSystemRights And FileSystemRights.Write) = FileSystemRights.Write Then appdata = dossierapp 'Si tous les utilisateurs ont les droits d'écriture dans le dossier Hemisfer.exe
+                End If
+            Next
+        Catch
+        End Try
         ' The folder must exist before version.dat is downloaded and the csv files are copied into
         ' it.
         If Not Directory.Exists(appdata) Then Directory.CreateDirectory(appdata)
@@ -216,6 +220,7 @@ Partial Public Class Hemisfer
             regnum = 0 : regname = hk.GetValue("regname", "")
             ' regnum stays 0 unless the stored number passes VerifEnreg for the stored name.
             texte = hk.GetValue("regnum", "") : If IsNumeric(texte) Then If VerifEnreg(regname, CInt(texte)) Then regnum = texte
+            If regnum > 0 Then NumRayon.Maximum = 99999
 
             ' An update is offered only when the downloaded version exceeds both the running
             ' version and the stored newversion.
@@ -233,6 +238,7 @@ Partial Public Class Hemisfer
         ' their names from ch().
         Traduction()
         station = New SitePh("", "") : obj = New Objectif("linear", ch(108)) : objlin = New Objectif("linear", ch(108))
+        ChoixFuseau()
         Activer() : AfficheNombres(ch(301))
     End Sub
 

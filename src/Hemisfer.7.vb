@@ -344,7 +344,7 @@ Partial Public Class Hemisfer
 
         'trajectoires du soleil aux solstices et aux équinoxes
         If BtnTraject.Checked Then
-            Dim jours() As Short = {DatePart("y", datephoto), 356, 20, _
+            Dim jours() As Short = {Math.Min(DatePart("y", datephoto), 365), 356, 20, _
              298, 80, 235, 204, 173}
             ' statraj holds the copy taken at the last draw. Any change to station invalidates the
             ' cached paths.

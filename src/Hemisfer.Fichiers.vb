@@ -71,6 +71,7 @@ Partial Public Class Hemisfer
             Else
                 station = New SitePh(ch)
             End If
+            ChoixFuseau()
         End If
 
         If IsNothing(arb) Then

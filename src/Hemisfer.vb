@@ -153,7 +153,7 @@ Partial Public Class Hemisfer
     ''' must be created before any point is added.
     ''' </summary>
     Private trajets(), analemmes() As List(Of Point)
-    Private trajcalc As Boolean
+    Friend trajcalc As Boolean
     Private analheure As Short
     Private averticoord As Boolean
     Private centre As Point
@@ -222,10 +222,6 @@ Partial Public Class Hemisfer
     Friend calclum As Boolean
     Friend transeul As Boolean
     Friend incpossol As Boolean
-    ''' <summary>
-    ''' Const, so it is fixed at compile time and cannot be changed from settings or at run time.
-    ''' </summary>
-    Const CSOL As Single = 1367
     Friend typeheure As Short
     Friend pasmin, pasjour, pasmois As Short
     Friend jourdebut, jourfin As Short, tatmbn, tatmdn As Short, jmaxb, jmaxd, tamplib, tamplid As Short

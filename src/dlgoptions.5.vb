@@ -84,7 +84,7 @@ Partial Public Class DlgOptions
         OptNorman.Text = My.Forms.Hemisfer.ch(161) & " (" & My.Forms.Hemisfer.ch(221).Replace("&", "&&") & ") *"
         OptThimonier.Text = My.Forms.Hemisfer.ch(162) & " (" & My.Forms.Hemisfer.ch(222) & ") *"
         EtiCorrect.Text = My.Forms.Hemisfer.ch(159)
-        OptZalrirex.Text = My.Forms.Hemisfer.ch(163) & " (" & My.Forms.Hemisfer.ch(223) & ") *"
+        OptSchleppi.Text = My.Forms.Hemisfer.ch(163) & " (" & My.Forms.Hemisfer.ch(223) & ") *"
         OptWalter.Text = My.Forms.Hemisfer.ch(164) & " (" & My.Forms.Hemisfer.ch(226).Replace("&", "&&") & ") *"
         OptLangXiang.Text = My.Forms.Hemisfer.ch(165) & " (" & My.Forms.Hemisfer.ch(225).Replace("&", "&&") & ") *"
         OptChen.Text = My.Forms.Hemisfer.ch(165) & " (" & My.Forms.Hemisfer.ch(224).Replace("&", "&&") & ") *"
