@@ -3,7 +3,7 @@ Partial Public Class Hemisfer
 
 #Region "Analyse"
 
-    Private Sub Analyser()
+    Private Sub Analyser() Handles BtnAnalyse.Click, MnuAnalyse.Click
         ' Nothing to do unless a sun path, LAI, tree density or thresholding is requested.
         If Not (calclum Or calcisf Or sfarbre Or modeseuil > 1) Then Exit Sub
         Dim bacg, bg, gammall, g2, incall, deminv As Single
@@ -140,7 +140,7 @@ Partial Public Class Hemisfer
                 ReDim tbrut(na), trans(na), transz(na), translx(na), transaz(na, nnmax)
                 If calcisf Then
                     ReDim kbrut(na), ks(na), g(na), pli(na), pmi(na), pk(na), kz(na), klx(na), kcc(na), kaz(na, nnmax), transcc(na), transp(na)
-                    ReDim trouees(na), kbrutcc(na), tbrutcc(na)
+                    ReDim trouees(na), kbrutcc(na), tbrutcc(na), w(na)
                     ReDim isfz(6, nz), alphaz(6, nz)
                 ElseIf sfarbre Then
                     ReDim pxcell(na, nnmax), d2cell(na, nnmax), projcell(na, nnmax), distcell(na, nnmax), sfol(na, nnmax)
@@ -222,9 +222,11 @@ Partial Public Class Hemisfer
                                     Else
                                         expo = (sbar - tbar) / ((1 / tbar) - (1 / sbar))
                                     End If
-                                    d2cell(img, cr3) += expo
-                                    projcell(img, cr3) += Projection(incl0, alfa)
-                                    pxcell(img, cr3) += 1
+                                    If img <= na Then
+                                        d2cell(img, cr3) += expo
+                                        projcell(img, cr3) += Projection(incl0, alfa)
+                                        pxcell(img, cr3) += 1
+                                    End If
                                     wch = ClasserPixel(i, j, img)
                                 Else
                                     wch = 2
@@ -325,7 +327,7 @@ Partial Public Class Hemisfer
                                                     it2 = it : itz4 = CShort(itz1 + 720)
                                                     If itz4 > 1440 Then
                                                         itz4 -= 1440
-                                                        it2 = CShort((it2 + 1) Mod 365)
+                                                        it2 = CShort(it2 Mod 365 + 1)
                                                     End If
                                                     tpa2(it2, itz4) += 1
                                                     ' e1 sums horizontal irradiance over every sun-path

@@ -280,8 +280,13 @@ Partial Public Class Hemisfer
             If (methcorr And 1 Or CInt(pente > 0)) Then
                 ligne = ligne & SepAv(Format(tbrut(i), ".00000"), s, -7) 'trans brute
             End If
-            ligne = ligne & SepAv(Format(trans(i), ".00000"), s, -7) 'trans moy
-            ligne = ligne & SepAv(Format(ks(i), "#0.000"), s, -7) 'K moy
+            ' Without slope correction trans and ks are not computed: the raw values stand for them.
+            If (methcorr And 1 Or CInt(pente > 0)) Then
+                ligne = ligne & SepAv(Format(trans(i), ".00000"), s, -7) 'trans moy
+                ligne = ligne & SepAv(Format(ks(i), "#0.000"), s, -7) 'K moy
+            Else
+                ligne = ligne & SepAv(Format(tbrut(i), ".00000"), s, -7) & SepAv(Format(kbrut(i), "#0.000"), s, -7)
+            End If
             If (methcorr And 8) Then
                 ligne = ligne & SepAv(Format(trouees(i), "#0.0000"), s, -7) 'trou
                 ' An omega of zero or less means none was computed for this ring, and "---" stands
@@ -326,8 +331,10 @@ Partial Public Class Hemisfer
                 If (ignore Or pxi(0, 0, 0) + pxs(0, 0) > 0) And numero > 0 Then
                     ligne = ligne & SepAv(Format(pxi(i, 0, j) + pxs(i, j), "0"), s, -7) 'Nbre de pixel INDET
                 End If
-                ligne = ligne & SepAv(Format(pxb(i, 0, j), "0"), s, -7) 'nbre de pixels bleus
-                ligne = ligne & SepAv(Format(pxn(i, 0, j), "0"), s, -7) 'nbre de pixels noirs
+                If numero > 0 Then
+                    ligne = ligne & SepAv(Format(pxb(i, 0, j), "0"), s, -7) 'nbre de pixels bleus
+                    ligne = ligne & SepAv(Format(pxn(i, 0, j), "0"), s, -7) 'nbre de pixels noirs
+                End If
                 If transaz(i, j) >= 0 Then
                     ligne = ligne & SepAv(Format(transaz(i, j), ".00000"), s, -7) 'trans moy
                     ligne = ligne & SepAv(Format(kaz(i, j), "0.000"), s, -7) 'K moy

@@ -117,7 +117,7 @@ Partial Public Class Hemisfer
                     ' tsr is in minutes: the zone's base UTC offset, plus 60 for daylight saving
                     ' when typeheure is 2.
                     If typeheure > 1 Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes
-                    If d.IsDaylightSavingTime And typeheure = 2 And fuseau.SupportsDaylightSavingTime Then tsr += 60
+                    If fuseau.IsDaylightSavingTime(d) And typeheure = 2 And fuseau.SupportsDaylightSavingTime Then tsr += 60
                     ' Longitude is worth 4 minutes per degree.
                     If typeheure > 1 Then tsr -= station.longit * 4
                     ' The equation of time is turned from radians to degrees, then to minutes at 4
@@ -176,7 +176,7 @@ Partial Public Class Hemisfer
             Next
             If finpas Then
                 fch += hr(i) : bhpotm += bhpotsm(i) : bhtopom += bhtopsm(i) : bheffm += bheffsm(i)
-                bnpotm += bnpotsm(i) : bneffm += bneffsm(i) : bppotm += bnpotsm(i) : bpeffm += bpeffsm(i)
+                bnpotm += bnpotsm(i) : bneffm += bneffsm(i) : bppotm += bppotsm(i) : bpeffm += bpeffsm(i)
                 nbem += nbsm(i) : rvm += rvsm(i)
                 ' Sums of per-minute fractions are divided by the minute count and scaled by the
                 ' solar constant, which gives W/m2.
@@ -337,7 +337,7 @@ Partial Public Class Hemisfer
     End Sub
 
     ''' <summary>Demande l'arrêt du calcul solaire</summary>
-    Private Sub DemandeArret()
+    Private Sub DemandeArret() Handles BtnArret.Click
         arret = True
     End Sub
 
@@ -349,30 +349,30 @@ Partial Public Class Hemisfer
 
 #Region "Envoi options"
     ''' <summary>Définition du site</summary>
-    Private Sub OptionsSite()
+    Private Sub OptionsSite() Handles MnuSite.Click, ImgSite.Click
         Options(1)
     End Sub
 
     ''' <summary>Définition du lieu d'observation</summary>
-    Private Sub OptionsObjectif()
+    Private Sub OptionsObjectif() Handles MnuObjectif.Click, ImgObjectif.Click
         Options(2)
     End Sub
 
     ''' <summary>Définition des couleurs d'affichage</summary>
-    Private Sub OptionsCouleurs()
+    Private Sub OptionsCouleurs() Handles MnuCouleurs.Click, ImgCouleurs.Click
         Options(3)
     End Sub
 
     ''' <summary>Définition des seuils d'affichage</summary>
-    Private Sub OptionsSeuil()
+    Private Sub OptionsSeuil() Handles MnuSeuil.Click, ImgSeuil.Click
         Options(4)
     End Sub
 
     ''' <summary>Options du calcul des ISF</summary>
-    Private Sub OptionsISF()
+    Private Sub OptionsISF() Handles MnuOptIsf.Click
         Options(5)
     End Sub
-    Private Sub OptionsISF2()
+    Private Sub OptionsISF2() Handles BtnIsf.DoubleClick
         ' Two steps in the three-state cycle leave it one step back. The options page then opened
         ' matches the new state: tree gives 6, otherwise 5.
         BasculeIsf()
@@ -381,7 +381,7 @@ Partial Public Class Hemisfer
     End Sub
 
     ''' <summary>Basculer entre sans calcul, calcul des ISF et arbre</summary>
-    Private Sub BasculeIsf()
+    Private Sub BasculeIsf() Handles BtnIsf.Click
         ' Cycle: no calculation → ISF → tree → no calculation.
         If sfarbre Then
             calcisf = False : sfarbre = False
@@ -402,27 +402,27 @@ Partial Public Class Hemisfer
     End Sub
 
     ''' <summary>Définition de la parcelle objet d'étude</summary>
-    Private Sub OptionsArbre()
+    Private Sub OptionsArbre() Handles MnuArbre.Click
         Options(6)
     End Sub
 
     ''' <summary>Options de calcul de la lumière</summary>
-    Private Sub OptionsLum()
+    Private Sub OptionsLum() Handles MnuOptLum.Click
         Options(7)
     End Sub
-    Private Sub OptionsLum2()
+    Private Sub OptionsLum2() Handles BtnLum.DoubleClick
         BasculeLum()
         Options(7)
     End Sub
 
     ''' <summary>Basculer entre calcul ou pas de lumière</summary>
-    Private Sub BasculeLum()
+    Private Sub BasculeLum() Handles BtnLum.Click
         ' calclum always follows the button state.
         BtnLum.Checked = Not (BtnLum.Checked)
         calclum = BtnLum.Checked
     End Sub
 
-    Private Sub OptionsResultats()
+    Private Sub OptionsResultats() Handles MnuResultats.Click
         Options(8)
     End Sub
 

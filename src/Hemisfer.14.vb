@@ -210,6 +210,101 @@ Partial Public Class Hemisfer
 
 #End Region
 
+#Region "Commandes de la fenêtre principale"
+
+    Private Sub Defiler() Handles DefX.Scroll, DefY.Scroll
+        AfficheImage(modeaff)
+    End Sub
+
+    ''' <summary>Date de DatDate et heure de DatHeure</summary>
+    Private Sub ChangeDate(ByVal sender As Object, ByVal e As EventArgs) Handles DatDate.ValueChanged, DatHeure.ValueChanged
+        Dim d As Date
+        If sender Is DatDate Then d = DatDate.Value.Date + datephoto.TimeOfDay Else d = datephoto.Date + DatHeure.Value.TimeOfDay
+        If d = datephoto Then Exit Sub
+        datephoto = d
+        If numimage > 0 Then paramodif = True
+        trajcalc = False
+        Cadre.Refresh()
+    End Sub
+
+    Private Sub Cercles() Handles BtnCercles.Click, MnuCercles.Click
+        BtnCercles.Checked = Not BtnCercles.Checked
+        MnuCercles.Checked = BtnCercles.Checked
+        Cadre.Refresh()
+    End Sub
+
+    Private Sub Traject() Handles BtnTraject.Click, MnuTraject.Click
+        BtnTraject.Checked = Not BtnTraject.Checked
+        MnuTraject.Checked = BtnTraject.Checked
+        Cadre.Refresh()
+    End Sub
+
+    Private Sub SauverParam() Handles BtnSauveParam.Click, MnuSauveParam.Click
+        SauveParam()
+    End Sub
+
+    Private Sub AideAide() Handles MnuAideAide.Click, BtnAide.Click
+        Help.ShowHelp(Me, HlpAide.HelpNamespace)
+    End Sub
+
+    Private Sub PageWeb() Handles MnuPageWeb.Click
+        AppelUrl("Hemisfer.url", "https://www.zalrirex.example/hemisfer/")
+    End Sub
+
+    Private Sub Faq() Handles MnuFaq.Click
+        AppelUrl("Faq.url", "https://www.zalrirex.example/hemisfer/faq.php")
+    End Sub
+
+    Private Sub APropos() Handles MnuAPropos.Click
+        MsgBox("Hemisfer " & Format(version, "0.0##") & vbCrLf & vbCrLf & _
+               MajIn(IIf(regnum > 0, ch(293) & " " & regname, ch(294))), , MajIn(ch(297)))
+    End Sub
+
+    Private Sub Quitter() Handles MnuQuitter.Click
+        Close()
+    End Sub
+
+    ''' <summary>Enregistre les options lues par Initialiser</summary>
+    Private Sub Fermeture() Handles Me.FormClosing
+        If paramodif And modeconf < 2 Then SauveParam(modeconf)
+        Dim hk As Microsoft.Win32.RegistryKey
+        Try
+            hk = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\Zalrirex\Hemisfer")
+        Catch
+            MsgBox(MajIn(ch(369)))
+            Exit Sub
+        End Try
+        Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+        Dim b As Func(Of Boolean, String) = Function(v) IIf(v, "1", "0")
+        Dim valeurs As New Dictionary(Of String, String) From {
+            {"top", Top}, {"left", Left}, {"width", Width}, {"height", Height}, {"language", fichierlng},
+            {"ringnumber", na}, {"ringangle", da.ToString(inv)}, {"sectornumber", nz}, {"sectorgroups", mz},
+            {"weightred", prouge}, {"weightgreen", pvert}, {"weightblue", pbleu}, {"ignorecolour", b(ignore)},
+            {"ignorered", cignore.R}, {"ignoregreen", cignore.G}, {"ignoreblue", cignore.B}, {"tolerignore", tignore},
+            {"lai", b(calcisf)}, {"calculations", isfmeth}, {"corrections", methcorr}, {"alphamin", alphamin},
+            {"alphamax", alphamax}, {"tolerance", tolerance.ToString(inv)}, {"crownarea", b(sfarbre)},
+            {"threshmode", modeseuil}, {"threshmeth", methseuil}, {"threshhold", seuildef}, {"threshmin", seuilmin},
+            {"threshmax", seuilmax}, {"encoding", IIf(jeu Is System.Text.Encoding.UTF8, "utf8", "ansi")},
+            {"results", moderes}, {"saving", modeconf}, {"sectorlai", b(isfparsect)}, {"synthesis", b(synthese)},
+            {"declinationini", b(declini)}, {"orderfiles", b(ordrefi)}, {"light", b(calclum)}, {"onlytransm", b(transeul)},
+            {"solarpos", b(incpossol)}, {"time", typeheure}, {"dstart", jourdebut}, {"dend", jourfin}, {"stepmin", pasmin},
+            {"stepday", pasjour}, {"stepmonth", pasmois}, {"transb", tatmbn}, {"transd", tatmdn}, {"dmaxb", jmaxb},
+            {"dmaxd", jmaxd}, {"tamplib", tamplib}, {"tamplid", tamplid}, {"corbar", b(corbar)}, {"socb", socb.ToString(inv)},
+            {"optionleft", posopt.X}, {"optiontop", posopt.Y}, {"freqleft", poshisto.X}, {"freqtop", poshisto.Y},
+            {"keepzoom", b(garderzoom)}, {"newversion", Math.Max(versiona, versiond).ToString(inv)}}
+        For Each v As KeyValuePair(Of String, String) In valeurs
+            hk.SetValue(v.Key, v.Value)
+        Next
+        Try
+            hk.SetValue("regname", regname & "") : hk.SetValue("regnum", CStr(regnum))
+        Catch
+            MsgBox(MajIn(ch(369)))
+        End Try
+        hk.Close()
+    End Sub
+
+#End Region
+
     ''' <summary>Ouvre une adresse internet</summary>
     Private Sub AppelUrl(ByVal fichier As String, ByVal url As String)
         Try

@@ -88,7 +88,7 @@ Partial Public Class Hemisfer
             End If
         End If
     End Sub
-    Private Sub Langue()
+    Private Sub Langue() Handles MnuLangue.Click
         ' With the English strings the filter reads MajIn("language files") + " (*.lng)|*.lng":
         ' one description followed by its pattern.
         DlgLng.Filter = MajIn(ch(327)) + " (" + ch(328) + ")|" + ch(328)
@@ -372,8 +372,8 @@ Partial Public Class Hemisfer
         ch(282) = "always if modified (file name like picture name)"
         ch(283) = "ask for confirmation"
         ch(284) = "on request only"
-        ch(284) = "file for all"
-        ch(284) = "file / picture"
+        ch(285) = "file for all"
+        ch(286) = "file / picture"
         ch(291) = "language"
         ch(292) = "software registration"
         ch(293) = "registered copy for"
@@ -594,7 +594,7 @@ Partial Public Class Hemisfer
         MnuAPropos.Text = MajIn(ch(297))
     End Sub
 
-    Private Sub Enregistrement()
+    Private Sub Enregistrement() Handles MnuEnreg.Click
         ' Controls stay disabled while the registration dialog is open.
         Desactiver()
         DlgEnreg.ShowDialog()
@@ -626,7 +626,7 @@ Partial Public Class Hemisfer
     ''' <summary>
     ''' Accepts drags carrying a file list, as a copy; anything else is refused.
     ''' </summary>
-    Private Sub Survol(sender As Object, e As DragEventArgs)
+    Private Sub Survol(sender As Object, e As DragEventArgs) Handles Me.DragEnter
         Dim d As DataObject = e.Data
         If d.ContainsFileDropList() Then
             e.Effect = DragDropEffects.Copy
@@ -635,7 +635,7 @@ Partial Public Class Hemisfer
         End If
     End Sub
 
-    Private Sub Depose(sender As Object, e As DragEventArgs)
+    Private Sub Depose(sender As Object, e As DragEventArgs) Handles Me.DragDrop
         Dim d As DataObject = e.Data
         Dim fichier As String
         If d.ContainsFileDropList() Then 'Deposer un fichier
@@ -714,7 +714,7 @@ Partial Public Class Hemisfer
             End If
         End If
     End Sub
-    Private Sub Params()
+    Private Sub Params() Handles BtnParam.Click, MnuParam.Click
         Dim indim As Integer
 
         DlgOuvrir.Filter = MajIn(ch(323)) + " (" + ch(324) + ")|" + ch(324)

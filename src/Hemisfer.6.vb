@@ -218,7 +218,7 @@ Partial Public Class Hemisfer
         End If
     End Sub
 
-    Private Sub TailleFenetre()
+    Private Sub TailleFenetre() Handles Me.Resize
         ' TailleCadre sets the zoom and the place before TestDefil lays out the scrollbars, and
         ' the image is redrawn last.
         If nbimages > 0 Then TailleCadre(1) : TestDefil() : AfficheImage(modeaff)

@@ -456,7 +456,7 @@ Partial Public Class Hemisfer
 'FONCTIONS GENERALES DE TRAITEMENT DES IMAGES
 ''''''''''''''''''''''''''''''''''''''''''''''''''
 
-    Private Sub Sauver()
+    Private Sub Sauver() Handles MnuSauver.Click
         With DlgSauver
             .Filter = MajIn(ch(341)) & " (" & ch(342) & ")|" & ch(342)
             .Filter &= "|" & MajIn(ch(337)) & " (" & ch(338) & _
@@ -520,19 +520,19 @@ Partial Public Class Hemisfer
                 pixformat)
                 bd = i2.LockBits(rect, ImageLockMode.ReadOnly, _
                 pixformat)
-                Marshal.Copy(octets, 0, bd.Scan0, octets.Length - 1)
+                Marshal.Copy(octets, 0, bd.Scan0, octets.Length)
+                i2.UnlockBits(bd)
                 ' Mode 1 gets the grey palette and other modes get palnb.
                 If modeaff = 1 Then i2.Palette = palgris _
                 Else i2.Palette = palnb
                 i2.Save(fn, x)
-                i2.UnlockBits(bd)
                 i2.Dispose()
                 i2 = Nothing
             End If
         End If
     End Sub
 
-    Private Sub Precedent()
+    Private Sub Precedent() Handles MnuPreced.Click, BtnPreced.Click
         If numimage <= 1 Then Exit Sub
         ' Changed parameters are saved before leaving the image, but only when modeconf < 2.
         If paramodif And modeconf < 2 Then SauveParam(modeconf)
@@ -543,7 +543,7 @@ Partial Public Class Hemisfer
         AfficheNombres() : Activer()
     End Sub
 
-    Private Sub Premier()
+    Private Sub Premier() Handles MnuPremier.Click
         ' Nothing happens when already on the first image.
         If numimage <= 1 Then Exit Sub
         If paramodif And modeconf < 2 Then SauveParam(modeconf)

@@ -21,7 +21,7 @@ Partial Public Class Hemisfer
 
 #Region "Photos suivante et dernière"
 
-   Private Sub Suivant()
+   Private Sub Suivant() Handles MnuSuivant.Click, BtnSuivant.Click
 
       If numimage < nbimages Then
 
@@ -42,7 +42,7 @@ Partial Public Class Hemisfer
       End If
    End Sub
 
-   Private Sub Dernier()
+   Private Sub Dernier() Handles MnuDernier.Click
 
       If numimage < nbimages Then
 
@@ -124,15 +124,15 @@ Partial Public Class Hemisfer
 
 #Region "Couleurs, gris et noir et blanc"
 
-   Private Sub ClicCouleurs()
+   Private Sub ClicCouleurs() Handles BtnCouleurs.Click, MnuAfficheCouleurs.Click
       AfficheImage(2) ' Affichage des couleurs
    End Sub
 
-   Private Sub ClicGris()
+   Private Sub ClicGris() Handles BtnGris.Click, MnuAfficheGris.Click
       AfficheImage(1) ' Affichage en gris
    End Sub
 
-   Private Sub ClicNoirBlanc()
+   Private Sub ClicNoirBlanc() Handles BtnNoirBlanc.Click, MnuAfficheNB.Click
       AfficheImage(0) ' Affichage en noir et blanc
    End Sub
 
@@ -142,7 +142,7 @@ Partial Public Class Hemisfer
 
 #Region "Zoom moins"
 
-   Private Sub ZoomMoins()
+   Private Sub ZoomMoins() Handles BtnZoomMoins.Click, MnuZoomMoins.Click
 
       Dim centre As Point
 
@@ -200,7 +200,7 @@ Partial Public Class Hemisfer
 
 #Region "Zoom plus"
 
-   Private Sub ZoomPlus()
+   Private Sub ZoomPlus() Handles BtnZoomPlus.Click, MnuZoomPlus.Click
 
       Dim centre As Point
 
@@ -246,7 +246,7 @@ Partial Public Class Hemisfer
 
 #Region "Garder zoom"
 
-   Private Sub GardeZoom()
+   Private Sub GardeZoom() Handles MnuGardeZoom.Click
       garderzoom = Not garderzoom
       MnuGardeZoom.Text = MajIn(ch(29)) & IIf(garderzoom, " ✓", "")
    End Sub
@@ -259,7 +259,7 @@ Partial Public Class Hemisfer
 
 #Region "Centres et rayon du cercle de l'orifice"
 
-   Private Sub ChangeCentreX()
+   Private Sub ChangeCentreX() Handles NumX.ValueChanged
 
       ' Outlines, thresholds and all ring histograms are invalidated even when the value is
       ' unchanged.
@@ -278,7 +278,7 @@ Partial Public Class Hemisfer
       End If
    End Sub
 
-   Private Sub ChangeCentreY()
+   Private Sub ChangeCentreY() Handles NumY.ValueChanged
 
       trajcalc = False
       seuilcalc = False
@@ -294,7 +294,7 @@ Partial Public Class Hemisfer
       End If
    End Sub
 
-   Private Sub ChangeRayon()
+   Private Sub ChangeRayon() Handles NumRayon.ValueChanged
 
       trajcalc = False
       seuilcalc = False
@@ -318,7 +318,7 @@ Partial Public Class Hemisfer
 
 #Region "Nord magnétique"
 
-   Private Sub ChangeNord()
+   Private Sub ChangeNord() Handles NumNord.ValueChanged
 
       Dim centre As Point ' Centre du soleil
 
@@ -360,7 +360,7 @@ Partial Public Class Hemisfer
 
 #Region "Déclinaison"
 
-   Private Sub ChangeDecli()
+   Private Sub ChangeDecli() Handles NumDecli.ValueChanged
 
       trajcalc = False
 
@@ -381,7 +381,7 @@ Partial Public Class Hemisfer
 
 #Region "Pente et exposition de la lentille"
 
-   Private Sub ChangePente()
+   Private Sub ChangePente() Handles NumPente.ValueChanged
 
       seuilcalc = False
       ' Only histograms of rings lying fully within 90 − pente are kept. For example, pente = 15
@@ -398,7 +398,7 @@ Partial Public Class Hemisfer
       End If
    End Sub
 
-   Private Sub ChangeExpos()
+   Private Sub ChangeExpos() Handles NumExpos.ValueChanged
 
       seuilcalc = False
       histocalc = CShort(Min(histocalc, Floor((90 - pente) / da)))
@@ -418,7 +418,7 @@ Partial Public Class Hemisfer
 
 #Region "Largeur des anneaux et nombre de secteurs"
 
-   Private Sub ChangeAnneaux()
+   Private Sub ChangeAnneaux() Handles NumAnneaux.ValueChanged
 
       seuilcalc = False
 
@@ -442,7 +442,7 @@ Partial Public Class Hemisfer
 
    End Sub
 
-   Private Sub ChangeLargAn()
+   Private Sub ChangeLargAn() Handles NumLargAn.ValueChanged
 
       seuilcalc = False
       histocalc = 0
@@ -462,7 +462,7 @@ Partial Public Class Hemisfer
 
    End Sub
 
-   Private Sub ChangeSecteurs()
+   Private Sub ChangeSecteurs() Handles NumSecteurs.ValueChanged
 
       If sfarbre = False Then nz = NumSecteurs.Value
 
@@ -474,7 +474,7 @@ Partial Public Class Hemisfer
 
 #Region "Seuil de luminosité"
 
-   Private Sub ChangeSeuil()
+   Private Sub ChangeSeuil() Handles NumSeuil.ValueChanged
 
       seuildef = NumSeuil.Value
 
@@ -534,7 +534,7 @@ Partial Public Class Hemisfer
 
 #Region "Seuillage"
 
-   Private Sub CalculSeuil()
+   Private Sub CalculSeuil() Handles BtnCalcSeuil.Click, MnuCalcSeuil.Click
       '---------------------------------------------------------------------------
       ' Cette procédure applique la méthode de seuillage de façon globale mais
       ' par anneau au lieu d'être par segment ce qui rend notre méthode plus

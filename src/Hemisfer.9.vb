@@ -50,8 +50,9 @@ Partial Public Class Hemisfer
         End If
 
         If calclum = True Then
-            ' Covers the whole hemisphere for light calculations, e.g. da = 5 gives 18 rings.
-            nab = Ceiling(90 / da)
+            ' Covers the whole hemisphere for light calculations, e.g. da = 5 gives 18 rings, within
+            ' the lens angle that rr covers.
+            nab = Ceiling(Min(90, obj.angle) / da)
         End If
 
         ' Rings 1..nab are already counted, so a call needing the same or fewer rings does
@@ -65,6 +66,7 @@ Partial Public Class Hemisfer
 
         ' Indique que le tableau est en cours de calcul
         histocalc = -1
+        CalculRr()
 
         ' Définit les variables utilisées
         ' -------------------------------
@@ -136,10 +138,10 @@ Partial Public Class Hemisfer
                             Case 4
                                 If x Mod 2 = 1 Then
                                     oc = octets(opl * y + (x - 1) / 2)
-                                    StRGB = pal.Entries(oc \ 16)
+                                    StRGB = pal.Entries(oc Mod 16)
                                 Else
                                     oc = octets(opl * y + x / 2)
-                                    StRGB = pal.Entries(oc Mod 16)
+                                    StRGB = pal.Entries(oc \ 16)
                                 End If
                         End Select
 
@@ -207,7 +209,7 @@ Partial Public Class Hemisfer
         Activer()
     End Sub
 
-    Private Sub AfficheHisto()
+    Private Sub AfficheHisto() Handles MnuFreq.Click
         If Histogr.Visible = True Then
             Histogr.Close()
         Else
@@ -293,15 +295,15 @@ Partial Public Class Hemisfer
             Case 8
                 Return palgris.Entries(octets(opl * y + x))
             Case 4
-                po = Int((x - 1) / 2)
+                po = Int(x / 2)
                 If 2 * po = x Then
                     Return palgris.Entries(octets(opl * y + po) \ 16)
                 Else
                     Return palgris.Entries(octets(opl * y + po) Mod 16)
                 End If
             Case 1
-                po = Int((x - 1) / 8)
-                mask = 8 * (po + 1) - x
+                po = Int(x / 8)
+                mask = 8 * (po + 1) - 1 - x
                 v = 2 ^ mask
                 ' Noir ou blanc
                 Return palgris.Entries((v And octets(opl * y + po)) / v)
@@ -362,7 +364,7 @@ Partial Public Class Hemisfer
                 Dim po As Short, ipal As Byte
 
                 ' Si x est pair, prendre les 4 bits de poids fort, sinon prendre les 4 bits de poids faible
-                po = Int((x - 1) / 2)
+                po = Int(x / 2)
                 ipal = octets(opl * y + po)
                 If 2 * po = x Then
                     c = pal.Entries(ipal \ 16)
@@ -398,8 +400,8 @@ Partial Public Class Hemisfer
                 End If
             Case 1
                 Dim po As Short, mask As Byte, isb As Byte
-                po = Int((x - 1) / 8)
-                mask = 8 * (po + 1) - x
+                po = Int(x / 8)
+                mask = 8 * (po + 1) - 1 - x
                 isb = 2 ^ mask
                 ' One-bit images always use seuil(0) and skip the ignored-colour test.
                 Return CInt(palgris.Entries((isb And octets(opl * y + po)) / isb).R < seuil(0)) + 1

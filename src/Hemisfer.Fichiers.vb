@@ -149,7 +149,6 @@ Partial Public Class Hemisfer
     Private Sub ChargeHvs(ByVal num As Short)
         'Charge les paramètres de l'image suivie à partir du .hvs
         Dim a As Int16
-        Dim ignorehvs As Byte
         Dim fichier As Byte()
         Dim r, v, b As Byte
         Dim l1, l2, l3, l4, l5 As Int16
@@ -158,7 +157,7 @@ Partial Public Class Hemisfer
 
         fichierpar = dossierpar + ensemblepar(num)
         'Pour supprimer erreur ignore inutile
-        If Not ignorefixe Then ignorehvs = False
+        If Not ignorefixe Then ignore = False
 
         Try
             'Charge le .hvs en table d'octets
@@ -181,11 +180,11 @@ Partial Public Class Hemisfer
             v = fichier(l1 + l2 + 12)
             b = fichier(l1 + l2 + 13)
             If Not ignorefixe And fichier(l1 + l2 + 14) = 1 Then
-                ignorehvs = True
+                ignore = True
             End If
             ' The colour to ignore comes from the file only when its flag byte is 1 and the
             ' settings do not fix it.
-            If ignorehvs And Not ignorefixe Then cignore = Color.FromArgb(r, v, b)
+            If ignore And Not ignorefixe Then cignore = Color.FromArgb(r, v, b)
             If fichier(l1 + l2 + 15) = 1 Then negatif = True Else negatif = False
 
             'Lecture du paramétrage
@@ -432,7 +431,7 @@ Partial Public Class Hemisfer
         Return ns
     End Function
 
-    Private Sub Charger()
+    Private Sub Charger() Handles BtnOuvrir.Click, MnuOuvrir.Click
         'Ouvrir un fichier de type image ou voxel
         'A n'utiliser que via Menu Fichier ou Bouton Charge
 

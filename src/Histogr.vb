@@ -79,6 +79,8 @@ Public Class Histogr
         ' Integer scaling leaves about 1% headroom above the tallest peak, e.g. a peak of 1000
         ' gives dim0 = 1010.
         dim0 *= 1.01
+        ' An empty histogram still gets a scale (the logarithmic one needs more than 1).
+        If dim0 < 2 Then dim0 = 2
         For coul As Byte = 0 To 4
             If SelYLin.Checked Then
                 fy = dimens.Height * (1 - Hemisfer.histo(coul, 0, 0) / dim0)
