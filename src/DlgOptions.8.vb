@@ -17,7 +17,7 @@ Partial Public Class DlgOptions
         ReDim triplets(oplrvb * hauteur - 1)
         Marshal.Copy(d.Scan0, triplets, 0, triplets.Length)
         dibrgb.UnlockBits(d)
-        opl = (largeur + 3) \ 4 * 4
+        opl = ((largeur + 3) \ 4) * 4
         dibgr = New Bitmap(largeur, hauteur, PixelFormat.Format8bppIndexed)
         dibnb = New Bitmap(largeur, hauteur, PixelFormat.Format8bppIndexed)
         Dim palette As ColorPalette = dibgr.Palette

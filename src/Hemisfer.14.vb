@@ -55,7 +55,7 @@ Partial Public Class Hemisfer
             Marshal.Copy(bd.Scan0, triplets, 0, triplets.Length)
             dib.UnlockBits(bd)
             dibgris = New Bitmap(taille.Width, taille.Height, PixelFormat.Format8bppIndexed)
-            opl = (taille.Width + 3) \ 4 * 4
+            opl = ((taille.Width + 3) \ 4) * 4
             ReDim octets(opl * taille.Height - 1)
             pal = dibgris.Palette : palgris = dibgris.Palette : palnb = dibgris.Palette
             For i As Integer = 0 To pal.Entries.Length - 1

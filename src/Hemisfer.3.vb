@@ -7,9 +7,9 @@ Partial Public Class Hemisfer
 
     Public Sub New()
         MyBase.New()
-        InitializeComponent()
 
-        'Valeurs par défaut, la base de registres peut les modifier (Initialiser)
+        'Valeurs par défaut, la base de registres peut les modifier (Initialiser) ;
+        'les contrôles créés par InitializeComponent les lisent déjà
         ReDim ch(511), seuil(0), lumin(255), gradnh(255)
         ReDim isf(6), isfs(6), isfcc(6), isfsc(6), isfwt(6), isflx(6), isfaz(6), sisfwt(6)
         ReDim alpha(6), alphas(6), alphacc(6), alphasc(6), alphawt(6), alphalx(6), alphaaz(6), salphawt(6)
@@ -24,6 +24,8 @@ Partial Public Class Hemisfer
         ordrexp = True : calcisf = True : synthese = True : declini = True : ordrefi = True : calclum = True : corbar = True
         fichisf = "" : fichlum = "" : extisf = "dat" : extlum = "dat" : sepisf = vbTab : seplum = vbTab
         commisf = "" : commlum = "" : jeu = System.Text.Encoding.UTF8
+
+        InitializeComponent()
         'Copie non enregistrée : rayon limité à 500 pixels
         NumRayon.Maximum = 500
     End Sub
