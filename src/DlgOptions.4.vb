@@ -57,6 +57,7 @@ Partial Class DlgOptions
         NumGamma.Value = Hemisfer.gam
         BtnNB2.Visible = Hemisfer.nbimages > 0
 
+        CboFuseau.Items.Clear()
         For Each z As TimeZoneInfo In TimeZoneInfo.GetSystemTimeZones
             CboFuseau.Items.Add(z)
         Next
@@ -78,8 +79,8 @@ Partial Class DlgOptions
         ' since the next lines read it.
         If Not IsNothing(Hemisfer.arb) Then arbchoisi = Hemisfer.arb.Clone
         CboSection.SelectedIndex = arbchoisi.section
-        CboInf.SelectedIndex = arbchoisi.formeinf
-        CboSup.SelectedIndex = arbchoisi.formesup
+        CboInf.SelectedIndex = Math.Min(arbchoisi.formeinf, CboInf.Items.Count - 1)
+        CboSup.SelectedIndex = Math.Min(arbchoisi.formesup, CboSup.Items.Count - 1)
         ' dlar and dlon are half sizes while the controls show full sizes, so dlar 1.5 shows 3.
         NumLargSection.Value = arbchoisi.dlar * 2
         NumLongSection.Value = arbchoisi.dlon * 2
@@ -188,10 +189,10 @@ Partial Class DlgOptions
         TxtExtLum.Text = Hemisfer.extlum
         OptSauveLum.Checked = (Hemisfer.fichlum <> "")
         TxtCommLum.Text = Hemisfer.commlum
-        SelMult.Checked = Hemisfer.resmult
+        SelMult.Checked = Hemisfer.resmult : SelUnique.Checked = Not Hemisfer.resmult
         ' Is compares references, so only the shared Encoding.UTF8 instance checks this box.
         ' Another UTF-8 encoding object does not.
-        SelUtf8.Checked = (Hemisfer.jeu Is System.Text.Encoding.UTF8)
+        SelUtf8.Checked = (Hemisfer.jeu Is System.Text.Encoding.UTF8) : SelAnsi.Checked = Not SelUtf8.Checked
         SelGlobal.Checked = (Hemisfer.moderes = 0)
         SelDetail.Checked = (Hemisfer.moderes = 1)
         SelComplet.Checked = (Hemisfer.moderes = 2)
@@ -208,18 +209,18 @@ Partial Class DlgOptions
 
     End Sub
 
-    Private Sub TabAvecRef()
+    Private Sub TabAvecRef() Handles TabSeuil.Enter, TabISF.Enter, TabLumiere.Enter
         LieRefs.Visible = True
         ' aides needs one entry per tab, indexed like TabOptions.
         HlpOptions.SetHelpKeyword(Me.BtnAide, aides(TabOptions.SelectedIndex))
     End Sub
 
-    Private Sub TabSansRef()
+    Private Sub TabSansRef() Handles TabSite.Enter, TabObjectif.Enter, TabCouleurs.Enter, TabCouronne.Enter, TabResultats.Enter
         LieRefs.Visible = False
         HlpOptions.SetHelpKeyword(Me.BtnAide, aides(TabOptions.SelectedIndex))
     End Sub
 
-    Private Sub FichierObj()
+    Private Sub FichierObj() Handles BtnChargeObj.Click
 
         ' Sélectionne ce fichier comme fichier par défaut
         DlgOuvrir.Filter = Hemisfer.ch(331) & " (" & Hemisfer.ch(332) & ")|" & Hemisfer.ch(332)
@@ -284,9 +285,9 @@ Partial Class DlgOptions
 
                         While Not parser.EndOfData
                             champs = parser.ReadFields
-                            ' Rows need more than five fields, with fields 2 to 4 passing
+                            ' Rows need at least five fields (a one-coefficient lens), with fields 2 to 4 passing
                             ' EstSimple; other rows are ignored.
-                            If champs.Length > 5 AndAlso (EstSimple(champs(2)) And EstSimple(champs(3)) And EstSimple(champs(4))) Then
+                            If champs.Length >= 5 AndAlso (EstSimple(champs(2)) And EstSimple(champs(3)) And EstSimple(champs(4))) Then
                                 ' Appliquer l'objectif cherché s'il n'a pas été défini sur la ligne de commande
                                 If champs(0) = Hemisfer.obj.nom And Not defini Then
                                     objectifs.Add(Hemisfer.obj.Clone)
@@ -334,7 +335,7 @@ Partial Class DlgOptions
         CboObjectif.Items.Add(Hemisfer.ch(109) & "...")
     End Sub
 
-    Private Sub FichierSites()
+    Private Sub FichierSites() Handles BtnChargeSites.Click
 
         ' Sélectionne ce fichier comme fichier par défaut
         DlgOuvrir.Filter = Hemisfer.ch(331) & " (" & Hemisfer.ch(332) & ")|" & Hemisfer.ch(332)

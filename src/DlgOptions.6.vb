@@ -7,7 +7,7 @@ Partial Public Class DlgOptions
     '*****************************************************************************************************
     '**PANNEAU GENERAL
     '*****************************************************************************************************
-    Private Sub ChoixLongitDMS()
+    Private Sub ChoixLongitDMS() Handles NumLongitDeg.ValueChanged, NumLongitMin.ValueChanged, NumLongitSec.ValueChanged
         ' blocage is set while another handler writes these fields, so that write does not loop
         ' back here.
         If blocage Then Return
@@ -26,7 +26,7 @@ Partial Public Class DlgOptions
         blocage = False
     End Sub
 
-    Private Sub ChoixLatitDMS()
+    Private Sub ChoixLatitDMS() Handles NumLatitDeg.ValueChanged, NumLatitMin.ValueChanged, NumLatitSec.ValueChanged
         If blocage Then Return
         ' Same conversion as for longitude, clamped at 90.
         latit = NumLatitDeg.Value + NumLatitMin.Value / 60 + NumLatitSec.Value / 3600
@@ -39,7 +39,7 @@ Partial Public Class DlgOptions
         blocage = False
     End Sub
 
-    Private Sub ChoixEstOuest()
+    Private Sub ChoixEstOuest() Handles SelEst.CheckedChanged
         ' The combo ends with an extra "new site" entry that has no SitePh, so only indices below
         ' sites.Count are edited.
         If (CboSite.SelectedIndex < 0) Or (CboSite.SelectedIndex >= sites.Count) Then Return
@@ -53,7 +53,7 @@ Partial Public Class DlgOptions
         BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
     End Sub
 
-    Private Sub ChoixNordSud()
+    Private Sub ChoixNordSud() Handles SelNord.CheckedChanged
         If (CboSite.SelectedIndex < 0) Or (CboSite.SelectedIndex >= sites.Count) Then Return
         If SelNord.Checked Then
             ' North positive, South negative.
@@ -67,13 +67,13 @@ Partial Public Class DlgOptions
     '*****************************************************************************************************
     '**PANNEAU GEOMETRIE
     '*****************************************************************************************************
-    Private Sub OptionIsf()
+    Private Sub OptionIsf() Handles OptIsf.CheckedChanged
         GrpIsf.Enabled = OptIsf.Checked
         ' The two options exclude each other; OptionArbre does the reverse.
         If OptIsf.Checked Then OptCouronne.Checked = False
     End Sub
 
-    Private Sub OptionLumiere()
+    Private Sub OptionLumiere() Handles OptLum.CheckedChanged
         GrpAnnee.Enabled = OptLum.Checked
         GrpJour.Enabled = OptLum.Checked
         GrpMod.Enabled = OptLum.Checked
@@ -82,12 +82,12 @@ Partial Public Class DlgOptions
     '*****************************************************************************************************
     '**SITES
     '*****************************************************************************************************
-    Public Sub NouveauSite()
+    Public Sub NouveauSite() Handles BtnNouvSite.Click
         CboSite.SelectedIndex = CboSite.Items.Count - 1
         CboSite.Focus()
     End Sub
 
-    Private Sub ChoixSite()
+    Private Sub ChoixSite() Handles CboSite.SelectedIndexChanged
         ' The trailing entry starts a new, blank site and lets a name be typed.
         If CboSite.SelectedIndex >= sites.Count Then
             CboSite.DropDownStyle = ComboBoxStyle.DropDown
@@ -122,13 +122,13 @@ Partial Public Class DlgOptions
         BtnEffaceSite.Enabled = (CboSite.Text <> "")
     End Sub
 
-    Private Sub DescSite()
+    Private Sub DescSite() Handles TxtDescSite.TextChanged
         If (CboSite.SelectedIndex >= sites.Count) Or (CboSite.SelectedIndex < 0) Then Return
         sites(CboSite.SelectedIndex).desc = TxtDescSite.Text
         BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
     End Sub
 
-    Private Sub FuseauSite()
+    Private Sub FuseauSite() Handles CboFuseau.SelectedIndexChanged
         If (CboSite.SelectedIndex >= sites.Count) Or (CboSite.SelectedIndex < 0) Then Return
         sites(CboSite.SelectedIndex).fuseau = CboFuseau.SelectedItem.Id
         BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
@@ -149,7 +149,7 @@ Partial Public Class DlgOptions
         Next i
     End Function
 
-    Private Sub ValideSite()
+    Private Sub ValideSite() Handles CboSite.Validated, BtnFauxOK.Click
         ' Runs when the typed name is confirmed.
         If CboSite.Text = "" Then Return
         If CboSite.SelectedIndex = -1 Then
@@ -175,18 +175,18 @@ Partial Public Class DlgOptions
         End If
     End Sub
 
-    Private Sub EffaceSite()
+    Private Sub EffaceSite() Handles BtnEffaceSite.Click
         Dim i As Integer = CboSite.SelectedIndex
-        If i >= 0 Then
+        If i >= 0 And i < sites.Count Then
             sites.RemoveAt(i)
             CboSite.Items.RemoveAt(i)
-            ' Deleting the first entry leaves the index at -1, with nothing selected.
-            CboSite.SelectedIndex = i - 1
+            ' Deleting the first entry selects the next one (or the "new" entry).
+            CboSite.SelectedIndex = Math.Max(i - 1, 0)
             BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
         End If
     End Sub
 
-    Private Sub SauveSites()
+    Private Sub SauveSites() Handles BtnSauveSite.Click
         ' An existing file is overwritten only after the user answers Yes.
         If File.Exists(Hemisfer.fichsites) Then
             Dim rep As DialogResult = MessageBox.Show(Hemisfer.fichsites & ":" & vbCrLf & Hemisfer.ch(510), "", MessageBoxButtons.YesNo)
@@ -217,12 +217,12 @@ Partial Public Class DlgOptions
     '*****************************************************************************************************
     '**OBJECTIFS
     '*****************************************************************************************************
-    Public Sub NouvelObj()
+    Public Sub NouvelObj() Handles BtnNouvObj.Click
         CboObjectif.SelectedIndex = CboObjectif.Items.Count - 1
         CboObjectif.Focus()
     End Sub
 
-    Private Sub ChoixObjectif()
+    Private Sub ChoixObjectif() Handles CboObjectif.SelectedIndexChanged
         ' The trailing entry starts a new, blank lens profile.
         If CboObjectif.SelectedIndex >= objectifs.Count Then
             CboObjectif.DropDownStyle = ComboBoxStyle.DropDown
@@ -245,19 +245,21 @@ Partial Public Class DlgOptions
         ObjectifModifiable(Not objchoisi.Equals(Hemisfer.objlin))
     End Sub
 
-    Private Sub DescObj()
+    Private Sub DescObj() Handles TxtDescObj.TextChanged
         If (CboObjectif.SelectedIndex >= objectifs.Count) Or (CboObjectif.SelectedIndex < 0) Then Return
         objchoisi.desc = TxtDescObj.Text
         BtnSauveObj.Enabled = Not CompObj(objectifs, objorig)
     End Sub
 
-    Private Sub AngleObjNum()
+    Private Sub AngleObjNum() Handles NumAngle.ValueChanged
+        ' The designer sets NumAngle before the bar's range: nothing to follow until the dialog exists.
+        If Not Created Then Return
         BarAngle.Value = CInt(NumAngle.Value)
         objchoisi.angle = CSng(NumAngle.Value)
         BtnSauveObj.Enabled = Not CompObj(objectifs, objorig)
     End Sub
 
-    Private Sub AngleObjBar()
+    Private Sub AngleObjBar() Handles BarAngle.ValueChanged
         ' Writing back only when the rounded value differs keeps a fractional NumAngle from being
         ' reset by the bar's echo.
         If Math.Round(NumAngle.Value) <> BarAngle.Value Then NumAngle.Value = CDec(BarAngle.Value)
@@ -277,7 +279,7 @@ Partial Public Class DlgOptions
         Next i
     End Function
 
-    Private Sub ValideObj()
+    Private Sub ValideObj() Handles CboObjectif.Validated, BtnFauxOK.Click
         If CboObjectif.Text = "" Then Return
         If CboObjectif.SelectedIndex = -1 Then
             For Each s As Object In CboObjectif.Items
@@ -299,12 +301,12 @@ Partial Public Class DlgOptions
         End If
     End Sub
 
-    Private Sub EffaceObj()
+    Private Sub EffaceObj() Handles BtnEffaceObj.Click
         Dim i As Integer = CboObjectif.SelectedIndex
-        If i >= 0 Then
+        If i >= 0 And i < objectifs.Count Then
             objectifs.RemoveAt(i)
             CboObjectif.Items.RemoveAt(i)
-            CboObjectif.SelectedIndex = i - 1
+            CboObjectif.SelectedIndex = Math.Max(i - 1, 0)
             BtnSauveObj.Enabled = Not CompObj(objectifs, objorig)
         End If
     End Sub
@@ -320,7 +322,7 @@ Partial Public Class DlgOptions
         TxtA4.Enabled = cond
     End Sub
 
-    Private Sub DessinGraphe(ByVal origine As Object, ByVal e As PaintEventArgs)
+    Private Sub DessinGraphe(ByVal origine As Object, ByVal e As PaintEventArgs) Handles ImgGeom.Paint
         Dim crayon As New Pen(Color.Red, 1)
         Dim pevert As New Pen(Color.Blue, 1)
         Dim pgris As New Pen(Color.Cyan, 1)
@@ -331,7 +333,6 @@ Partial Public Class DlgOptions
         Dim deltx As Point
         ' A True Tag on the sender skips drawing.
         If origine.tag Then Return
-        ImgGeom.Image = Nothing
         ' One segment per degree, 2 pixels apart: degree 45 is at x = 96.
         For deg = 1 To CByte(BarAngle.Value)
             sum = 0
@@ -350,7 +351,7 @@ Partial Public Class DlgOptions
         e.Graphics.DrawRectangle(pevert, New Rectangle(6, 6, 180, 110))
     End Sub
 
-    Private Sub SauveObj()
+    Private Sub SauveObj() Handles BtnSauveObj.Click
         If File.Exists(Hemisfer.fichobj) Then
             ' The graph's Paint handler is detached while the message box is up and reattached
             ' afterwards, with one redraw.
@@ -383,11 +384,11 @@ Partial Public Class DlgOptions
         BtnSauveObj.Enabled = Not CompObj(objectifs, objorig)
     End Sub
 
-    Private Sub FocusCoeff(ByVal champ As TextBox, ByVal e As System.EventArgs)
+    Private Sub FocusCoeff(ByVal champ As TextBox, ByVal e As System.EventArgs) Handles TxtA1.Enter, TxtA2.Enter, TxtA3.Enter, TxtA4.Enter
         champ.SelectAll()
     End Sub
 
-    Private Sub EntreeCoeff(ByVal champ As TextBox, ByVal e As System.EventArgs)
+    Private Sub EntreeCoeff(ByVal champ As TextBox, ByVal e As System.EventArgs) Handles TxtA1.Validated, TxtA2.Validated, TxtA3.Validated, TxtA4.Validated
         Dim i, num As Byte
         Dim formul As Single = 0
 
@@ -434,7 +435,7 @@ Partial Public Class DlgOptions
         End If
     End Sub
 
-    Private Sub EntreeNum(ByVal champ As NumericUpDown, ByVal e As KeyEventArgs)
+    Private Sub EntreeNum(ByVal champ As NumericUpDown, ByVal e As KeyEventArgs) Handles NumAmpliB.KeyDown, NumAmpliD.KeyDown, NumJMaxB.KeyDown, NumJMaxD.KeyDown, NumTAtmB.KeyDown, NumTAtmD.KeyDown, NumAlphaMin.KeyDown, NumAlti.KeyDown, NumAngle.KeyDown, NumDebut.KeyDown, NumFin.KeyDown, NumLongitSec.KeyDown, NumLatitSec.KeyDown, NumLongitMin.KeyDown, NumLatitMin.KeyDown, NumLatitDeg.KeyDown, NumLongitDeg.KeyDown, NumLongit.KeyDown, NumLatit.KeyDown, NumRouge.KeyDown, NumVert.KeyDown, NumBleu.KeyDown, NumSeuilMin.KeyDown, NumSeuilMax.KeyDown, NumSeuilMan.KeyDown, NumSocB.KeyDown, NumM.KeyDown, NumAlphaMax.KeyDown, NumP.KeyDown, NumGamma.KeyDown, NumToler.KeyDown, NumDecli.KeyDown, NumAnneaux.KeyDown, NumDPDV.KeyDown, NumHPDV.KeyDown, NumHBase.KeyDown, NumHInf.KeyDown, NumHSup.KeyDown, NumLargSection.KeyDown, NumLongSection.KeyDown, NumAzPDV.KeyDown, NumAzSection.KeyDown, NumEst.KeyDown, NumNord.KeyDown, NumTol.KeyDown, NumAzProfil.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter clamps the typed value into the control's range and selects the text.
             If champ.Value > champ.Maximum Then champ.Value = champ.Maximum
@@ -443,14 +444,14 @@ Partial Public Class DlgOptions
         End If
     End Sub
 
-    Private Sub ChoixIgnore()
+    Private Sub ChoixIgnore() Handles BtnIgnore.Click, BtnX.Click
         If DlgCouleur.ShowDialog() = DialogResult.OK Then
             BtnIgnore.BackColor = DlgCouleur.Color
             OptIgnore.Checked = True
         End If
     End Sub
 
-    Private Sub BasculeIgnore()
+    Private Sub BasculeIgnore() Handles OptIgnore.CheckedChanged
         If OptIgnore.Checked Then
             BtnIgnore.Visible = True
             BtnX.Visible = False
@@ -464,25 +465,25 @@ Partial Public Class DlgOptions
         End If
     End Sub
 
-    Private Sub Aide()
+    Private Sub Aide() Handles BtnAide.Click
         Help.ShowHelp(Me, HlpOptions.HelpNamespace, HelpNavigator.Topic, aides(TabOptions.SelectedIndex))
     End Sub
 
-    Private Sub References()
+    Private Sub References() Handles LieRefs.LinkClicked
         Help.ShowHelp(Me, HlpOptions.HelpNamespace, HelpNavigator.Topic, "ref.htm")
     End Sub
 
-    Private Sub OptionArbre()
+    Private Sub OptionArbre() Handles OptCouronne.CheckedChanged
         GrpCouronne.Enabled = OptCouronne.Checked
         If OptCouronne.Checked Then OptIsf.Checked = False
     End Sub
 
-    Private Sub ChoixCouronne()
+    Private Sub ChoixCouronne() Handles CboInf.SelectedIndexChanged, CboSup.SelectedIndexChanged, NumLargSection.ValueChanged, NumLongSection.ValueChanged, NumAzSection.ValueChanged, NumHSup.ValueChanged, NumHInf.ValueChanged, NumHBase.ValueChanged, NumTol.ValueChanged, NumHPDV.ValueChanged, NumNord.ValueChanged, NumEst.ValueChanged, NumAzProfil.ValueChanged
         ImgPlan.Refresh()
         ImgProfil.Refresh()
     End Sub
 
-    Private Sub ChoixBase()
+    Private Sub ChoixBase() Handles CboSection.SelectedIndexChanged
         ' The indices are kept before Clear empties both lists.
         Dim i As Short = CShort(CboInf.SelectedIndex)
         Dim j As Short = CShort(CboSup.SelectedIndex)
@@ -504,7 +505,7 @@ Partial Public Class DlgOptions
         ImgProfil.Refresh()
     End Sub
 
-    Private Sub PdvPol()
+    Private Sub PdvPol() Handles NumNord.ValueChanged, NumEst.ValueChanged
         If blocage Then Return
         blocage = True
         ' Adding 360 and taking Mod 360 keeps the azimuth in 0 to 359.
@@ -518,7 +519,7 @@ Partial Public Class DlgOptions
     ''' Inverse of PdvPol; blocage stops the two from triggering each other. Azimuth is taken from
     ''' north towards east: distance 10 at 90° gives north 0, east 10.
     ''' </summary>
-    Private Sub PdvCart()
+    Private Sub PdvCart() Handles NumDPDV.ValueChanged, NumAzPDV.ValueChanged
         If blocage Then Return
         blocage = True
         NumNord.Value = CDec(Math.Round(NumDPDV.Value * Math.Cos(Trigo.Radians(CSng(NumAzPDV.Value))), 2))

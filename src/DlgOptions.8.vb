@@ -30,7 +30,7 @@ Partial Public Class DlgOptions
     End Sub
 
     ''' <summary>Transmet les options affichées à la fenêtre principale (inverse d'Initialiser)</summary>
-    Private Sub Appliquer()
+    Private Sub Appliquer() Handles BtnAppliquer.Click
         With My.Forms.Hemisfer
             .prouge = NumRouge.Value : .pvert = NumVert.Value : .pbleu = NumBleu.Value
             .coulfixe = OptCoulFixe.Checked
@@ -97,8 +97,162 @@ Partial Public Class DlgOptions
             'Les calculs dépendant des options sont à refaire
             .histocalc = 0 : .lumincalc = False : .griscalc = False : .palcalc = False
             .palnbcalc = False : .seuilcalc = False : .trajcalc = False
+            If sepisf <> "" Then .sepisf = sepisf
+            If seplum <> "" Then .seplum = seplum
             .AfficheNombres()
         End With
+    End Sub
+
+    '*****************************************************************************************************
+    '**SITE : coordonnées décimales, altitude et déclinaison du site choisi
+    '*****************************************************************************************************
+    Private Sub ChoixLongit() Handles NumLongit.ValueChanged
+        sitechoisi.longit = IIf(SelEst.Checked, 1, -1) * NumLongit.Value
+        BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
+        If blocage Then Return
+        blocage = True
+        EnDMS(NumLongit.Value, NumLongitDeg, NumLongitMin, NumLongitSec)
+        blocage = False
+    End Sub
+
+    Private Sub ChoixLatit() Handles NumLatit.ValueChanged
+        sitechoisi.latit = IIf(SelNord.Checked, 1, -1) * NumLatit.Value
+        BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
+        If blocage Then Return
+        blocage = True
+        EnDMS(NumLatit.Value, NumLatitDeg, NumLatitMin, NumLatitSec)
+        blocage = False
+    End Sub
+
+    Private Sub EnDMS(ByVal v As Decimal, ByVal deg As NumericUpDown, ByVal min As NumericUpDown, ByVal sec As NumericUpDown)
+        Dim s As Integer = CInt(Math.Round(v * 3600))
+        deg.Value = s \ 3600 : min.Value = (s Mod 3600) \ 60 : sec.Value = s Mod 60
+    End Sub
+
+    Private Sub ChoixAltiDecli() Handles NumAlti.ValueChanged, NumDecli.ValueChanged
+        sitechoisi.alt = NumAlti.Value : sitechoisi.decl = NumDecli.Value
+        BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
+    End Sub
+
+    '*****************************************************************************************************
+    '**OBJECTIF, COULEURS ET SEUILS
+    '*****************************************************************************************************
+    Private Sub RedessineGraphe() Handles CboObjectif.SelectedIndexChanged, NumAngle.ValueChanged, TxtA1.TextChanged, TxtA2.TextChanged, TxtA3.TextChanged, TxtA4.TextChanged, TxtA5.TextChanged
+        ImgGeom.Invalidate()
+    End Sub
+
+    '''<summary>Les curseurs et les champs numériques se suivent</summary>
+    Private Sub CurseurVersNum(ByVal sender As Object, ByVal e As EventArgs) Handles CurRouge.ValueChanged, CurVert.ValueChanged, CurBleu.ValueChanged, CurSeuilMin.ValueChanged, CurSeuilMan.ValueChanged, CurSeuilMax.ValueChanged
+        If Not Created Then Return
+        For Each num As NumericUpDown In Controls.Find(sender.Name.Replace("Cur", "Num"), True)
+            If num.Value <> sender.Value Then num.Value = sender.Value
+        Next
+    End Sub
+
+    Private Sub NumVersCurseur(ByVal sender As Object, ByVal e As EventArgs) Handles NumRouge.ValueChanged, NumVert.ValueChanged, NumBleu.ValueChanged, NumSeuilMin.ValueChanged, NumSeuilMan.ValueChanged, NumSeuilMax.ValueChanged
+        If Not Created Then Return
+        For Each cur As TrackBar In Controls.Find(sender.Name.Replace("Num", "Cur"), True)
+            If cur.Value <> sender.Value Then cur.Value = sender.Value
+        Next
+    End Sub
+
+    '''<summary>Pondérations prédéfinies (rouge, vert, bleu)</summary>
+    Private Sub Ponderation(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBlanc.Click, BtnOeil.Click, BtnRouge.Click, BtnVert.Click, BtnBleu.Click, BtnCyan.Click, BtnJaune.Click, BtnMagenta.Click
+        Dim p() As Short
+        Select Case sender.Name
+            Case "BtnBlanc" : p = {33, 33, 34}
+            Case "BtnOeil" : p = {30, 59, 11}
+            Case "BtnRouge" : p = {100, 0, 0}
+            Case "BtnVert" : p = {0, 100, 0}
+            Case "BtnBleu" : p = {0, 0, 100}
+            Case "BtnCyan" : p = {0, 50, 50}
+            Case "BtnJaune" : p = {50, 50, 0}
+            Case Else : p = {50, 0, 50}
+        End Select
+        NumRouge.Value = p(0) : NumVert.Value = p(1) : NumBleu.Value = p(2)
+    End Sub
+
+    '''<summary>Mode de seuillage (Tag) : valeur manuelle ou bornes et méthode automatiques</summary>
+    Private Sub ChoixModeSeuil(ByVal sender As Object, ByVal e As EventArgs) Handles SelSeuilMan.CheckedChanged, SelSeuilPar.CheckedChanged, SelSeuilAuto.CheckedChanged, SelSeuilAnneaux.CheckedChanged, SelSeuilSepar.CheckedChanged
+        If Not sender.Checked Then Return
+        Dim auto As Boolean = CInt(sender.Tag) >= 2
+        NumSeuilMan.Enabled = Not auto : CurSeuilMan.Enabled = Not auto
+        NumSeuilMin.Enabled = auto : CurSeuilMin.Enabled = auto : NumSeuilMax.Enabled = auto : CurSeuilMax.Enabled = auto
+        SelSeuilNH.Enabled = auto : SelSeuilRC.Enabled = auto
+    End Sub
+
+    '*****************************************************************************************************
+    '**COURONNE : plan et profil
+    '*****************************************************************************************************
+    '''<summary>Formes de la couronne affichée : partie inférieure et supérieure, origine à la jonction</summary>
+    Private Function FormesCouronne() As Forme3d()
+        Dim lon As Single = NumLongSection.Value / 2, lar As Single = NumLargSection.Value / 2
+        Return {New Forme3d(CboSection.SelectedIndex, CboInf.SelectedIndex, lon, lar, -NumHInf.Value),
+                New Forme3d(CboSection.SelectedIndex, CboSup.SelectedIndex, lon, lar, NumHSup.Value)}
+    End Function
+
+    Private Sub DessinPlan(ByVal sender As Object, ByVal e As PaintEventArgs) Handles ImgPlan.Paint
+        Dim formes() As Forme3d = FormesCouronne()
+        Dim pdv As New Vecteur3d(NumNord.Value, NumEst.Value, 0)
+        Dim ech As Single = 0.4 * ImgPlan.ClientSize.Width / Math.Max(Math.Max(formes(0).e.x, formes(0).e.y), pdv.Longueur)
+        Dim c As New PointF(ImgPlan.ClientSize.Width / 2, ImgPlan.ClientSize.Height / 2)
+        Dim pts As New List(Of PointF)
+        For Each v As Vecteur3d In formes(1).Contour(New Vecteur3d(0, 0, 1000))(1)
+            v.RotationZ(Trigo.Radians(NumAzSection.Value))
+            pts.Add(New PointF(c.X + v.y * ech, c.Y - v.x * ech))   'nord en haut, est à droite
+        Next
+        e.Graphics.DrawLines(Pens.DarkGreen, pts.ToArray)
+        e.Graphics.FillEllipse(Brushes.Red, c.X + pdv.y * ech - 3, c.Y - pdv.x * ech - 3, 6, 6)
+    End Sub
+
+    Private Sub DessinProfil(ByVal sender As Object, ByVal e As PaintEventArgs) Handles ImgProfil.Paint
+        Dim formes() As Forme3d = FormesCouronne()
+        Dim az As Single = Trigo.Radians(NumAzProfil.Value - NumAzSection.Value)
+        Dim loin As New Vecteur3d(1000 * Math.Cos(az), 1000 * Math.Sin(az), 0)
+        Dim haut As Single = NumHBase.Value + NumHInf.Value + NumHSup.Value
+        Dim ech As Single = 0.9 * ImgProfil.ClientSize.Height / Math.Max(haut, 2 * Math.Max(formes(0).e.x, formes(0).e.y))
+        Dim sol As Single = 0.95 * ImgProfil.ClientSize.Height, x0 As Single = ImgProfil.ClientSize.Width / 2
+        e.Graphics.DrawLine(Pens.Brown, 0, sol, ImgProfil.ClientSize.Width, sol)
+        e.Graphics.DrawLine(Pens.Brown, x0, sol, x0, sol - NumHBase.Value * ech)
+        For Each f As Forme3d In formes
+            For Each trace As List(Of Vecteur3d) In f.Contour(loin)
+                If trace.Count < 2 Then Continue For
+                Dim pts As New List(Of PointF)
+                For Each v As Vecteur3d In trace
+                    'vue de loin dans la direction az : abscisse perpendiculaire, ordonnée en hauteur
+                    pts.Add(New PointF(x0 + (v.y * Math.Cos(az) - v.x * Math.Sin(az)) * ech, _
+                                       sol - (NumHBase.Value + NumHInf.Value + v.z) * ech))
+                Next
+                e.Graphics.DrawLines(Pens.DarkGreen, pts.ToArray)
+            Next
+        Next
+    End Sub
+
+    '*****************************************************************************************************
+    '**RESULTATS
+    '*****************************************************************************************************
+    Private sepisf, seplum As String
+
+    Private Sub FichierResultats(ByVal sender As Object, ByVal e As EventArgs) Handles BtnFichierIsf.Click, BtnFichierLum.Click
+        Dim isf As Boolean = (sender Is BtnFichierIsf)
+        DlgSauver.FileName = IIf(isf, TxtFichierIsf.Text, TxtFichierLum.Text)
+        DlgSauver.OverwritePrompt = False
+        If DlgSauver.ShowDialog() <> DialogResult.OK Then Return
+        'Séparateur selon le type choisi : tabulateur, virgule, point-virgule, espaces
+        Dim sep As String = {vbTab, ",", ";", " "}(Math.Min(3, Math.Max(0, DlgSauver.FilterIndex - 1)))
+        If isf Then
+            TxtFichierIsf.Text = DlgSauver.FileName : OptSauveIsf.Checked = True : sepisf = sep
+        Else
+            TxtFichierLum.Text = DlgSauver.FileName : OptSauveLum.Checked = True : seplum = sep
+        End If
+    End Sub
+
+    '''<summary>Un fichier par image (extensions) ou un fichier pour toutes (noms de fichiers)</summary>
+    Private Sub ChoixMult() Handles SelMult.CheckedChanged, SelUnique.CheckedChanged
+        TxtExtIsf.Visible = SelMult.Checked : TxtExtLum.Visible = SelMult.Checked
+        EtiExtIsf.Visible = SelMult.Checked : EtiExtLum.Visible = SelMult.Checked
+        TxtFichierIsf.Visible = Not SelMult.Checked : TxtFichierLum.Visible = Not SelMult.Checked
+        BtnFichierIsf.Visible = Not SelMult.Checked : BtnFichierLum.Visible = Not SelMult.Checked
     End Sub
 
 End Class

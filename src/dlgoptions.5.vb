@@ -151,7 +151,7 @@ Partial Public Class DlgOptions
         DlgSauver.Filter &= "|" & My.Forms.Hemisfer.ch(335) & " (" & My.Forms.Hemisfer.ch(336) & ")|" & My.Forms.Hemisfer.ch(336)
     End Sub
 
-    Private Sub GrisEtNB()
+    Private Sub GrisEtNB() Handles NumRouge.ValueChanged, NumVert.ValueChanged, NumBleu.ValueChanged, NumSeuilMan.ValueChanged
         ' The previews are built only when displaying them is enabled.
         If Not affichergris Then Return
         ' The gray buffer holds opl bytes per row for hauteur rows. opl must equal the stride of
@@ -201,7 +201,7 @@ Partial Public Class DlgOptions
         BtnNB2.Image = dibnb : BtnNB2.Refresh()
     End Sub
 
-    Private Sub Accepter()
+    Private Sub Accepter() Handles BtnOK.Click
         ' The settings are applied before OK is returned, so the caller sees them already in
         ' force.
         Appliquer()
