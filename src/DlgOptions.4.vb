@@ -317,9 +317,9 @@ Partial Class DlgOptions
             Next
             If trouve Then
                 Exit For
-            ElseIf reconnu And essai = 1 Then
-                ' The current lens is appended when the accepted file lacks it, so it can still be
-                ' selected.
+            ElseIf essai = 1 And (reconnu Or objectifs.Count = 0) Then
+                ' The current lens is appended when the accepted file lacks it (or when no file
+                ' could be read), so it can still be selected.
                 objectifs.Add(Hemisfer.obj.Clone)
                 objorig.Add(Hemisfer.obj.Clone)
             End If

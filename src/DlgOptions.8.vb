@@ -129,8 +129,13 @@ Partial Public Class DlgOptions
         deg.Value = s \ 3600 : min.Value = (s Mod 3600) \ 60 : sec.Value = s Mod 60
     End Sub
 
-    Private Sub ChoixAltiDecli() Handles NumAlti.ValueChanged, NumDecli.ValueChanged
-        sitechoisi.alt = NumAlti.Value : sitechoisi.decl = NumDecli.Value
+    Private Sub ChoixAlti() Handles NumAlti.ValueChanged
+        sitechoisi.alt = NumAlti.Value
+        BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
+    End Sub
+
+    Private Sub ChoixDecli() Handles NumDecli.ValueChanged
+        sitechoisi.decl = NumDecli.Value
         BtnSauveSite.Enabled = Not CompSites(sites, sitesorig)
     End Sub
 

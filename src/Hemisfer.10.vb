@@ -740,8 +740,8 @@ Partial Public Class Hemisfer
                     EcritLum(imgt, tpa2, tpa2n, e1, e, tn, teta2, ts, alfa2, tr, alfa2n, taupente, bisogb, bisogcc, phimoy2 / bis2)
                     jred = 303
                 Else
-                    ' 405 reports that the sun path was requested without station coordinates.
-                    jred = 405
+                    ' 505 reports that the sun path was requested without station coordinates.
+                    jred = 505
                 End If
             End If
             ' With modeconf 0, parameters are saved after each image.
