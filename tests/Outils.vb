@@ -1,13 +1,25 @@
 Imports System.Reflection
 
-''' <summary>Accès aux membres privés de la fenêtre principale, comme le font ses propres contrôles</summary>
+''' <summary>Accès aux membres privés des fenêtres, comme le font leurs propres contrôles</summary>
 Module Outils
     Private Const Drapeaux As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
+    ''' <summary>Fenêtre principale neuve, démarrée sans réglages enregistrés</summary>
     Function Fenetre() As Global.Hemisfer.Hemisfer
+        Global.Hemisfer.My.MyProject.Forms.Hemisfer = Nothing
+        Global.Hemisfer.My.MyProject.Forms.DlgOptions = Nothing
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Zalrirex\Hemisfer", False)
         Dim f As Global.Hemisfer.Hemisfer = Global.Hemisfer.My.MyProject.Forms.Hemisfer
-        If Not f.Visible Then f.Show() : Application.DoEvents()
+        f.Show() : Application.DoEvents()
         Return f
+    End Function
+
+    ''' <summary>Boîte des options ouverte (non modale) sur la fenêtre principale</summary>
+    Function Options(ByVal page As Byte) As Global.Hemisfer.DlgOptions
+        Global.Hemisfer.My.MyProject.Forms.Hemisfer.numopt = page
+        Dim d As Global.Hemisfer.DlgOptions = Global.Hemisfer.My.MyProject.Forms.DlgOptions
+        d.Show() : Application.DoEvents()
+        Return d
     End Function
 
     Function Appel(ByVal o As Object, ByVal nom As String, ByVal ParamArray args() As Object) As Object
@@ -25,23 +37,46 @@ Module Outils
         o.GetType().GetField(nom, Drapeaux).SetValue(o, valeur)
     End Sub
 
-    ''' <summary>Dossier temporaire avec des photos hémisphériques faites ici</summary>
-    Function Dossier(ParamArray formats() As PixelFormat) As String
+    Function Ctl(Of T)(ByVal o As Object, ByVal nom As String) As T
+        Dim p As PropertyInfo = o.GetType().GetProperty(nom, Drapeaux)
+        If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+        Return CType(o.GetType().GetField(nom, Drapeaux).GetValue(o), T)
+    End Function
+
+    ''' <summary>Dossier temporaire avec des photos hémisphériques faites ici : la i-ième a une trouée plus grande</summary>
+    Function Dossier(ByVal nombre As Integer) As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName()) & "/"
         IO.Directory.CreateDirectory(d)
-        For i As Integer = 0 To formats.Length - 1
+        For i As Integer = 0 To nombre - 1
             Using b As New Bitmap(200, 200, PixelFormat.Format24bppRgb)
                 Using g As Graphics = Graphics.FromImage(b)
                     g.Clear(Color.Black)
-                    g.FillEllipse(New SolidBrush(Color.FromArgb(120, 170, 230)), 10, 10, 180, 180)
-                    g.FillEllipse(New SolidBrush(Color.FromArgb(30, 60, 20)), 40 + 10 * i, 50, 60 + 30 * i, 70)
+                    g.FillEllipse(New SolidBrush(Color.FromArgb(30, 60, 20)), 10, 10, 180, 180)
+                    g.FillEllipse(New SolidBrush(Color.FromArgb(200, 220, 250)), 70 - 20 * i, 70 - 20 * i, 60 + 40 * i, 60 + 40 * i)
                 End Using
-                Dim c As Bitmap = b.Clone(New Rectangle(0, 0, 200, 200), formats(i))
-                c.Save(d & "photo" & i & IIf(formats(i) = PixelFormat.Format24bppRgb, ".png", ".bmp"), If(formats(i) = PixelFormat.Format24bppRgb, Imaging.ImageFormat.Png, Imaging.ImageFormat.Bmp))
+                b.Save(d & "photo" & i & ".png", Imaging.ImageFormat.Png)
             End Using
         Next
         Return d
     End Function
+
+    ''' <summary>Image BMP à palette écrite octet par octet, lignes de haut en bas</summary>
+    Sub EcrireBmp(ByVal chemin As String, ByVal bits As Integer, ByVal largeur As Integer, ByVal lignes()() As Byte, ByVal palette() As Color)
+        Dim ligne As Integer = ((largeur * bits + 31) \ 32) * 4, debut As Integer = 54 + 4 * palette.Length
+        Using w As New IO.BinaryWriter(IO.File.Create(chemin))
+            w.Write(CShort(&H4D42)) : w.Write(debut + ligne * lignes.Length) : w.Write(0) : w.Write(debut)
+            w.Write(40) : w.Write(largeur) : w.Write(lignes.Length) : w.Write(CShort(1)) : w.Write(CShort(bits))
+            w.Write(0) : w.Write(ligne * lignes.Length) : w.Write(2835) : w.Write(2835) : w.Write(palette.Length) : w.Write(0)
+            For Each c As Color In palette
+                w.Write(c.B) : w.Write(c.G) : w.Write(c.R) : w.Write(CByte(0))
+            Next
+            For y As Integer = lignes.Length - 1 To 0 Step -1
+                Dim octets(ligne - 1) As Byte
+                Array.Copy(lignes(y), octets, lignes(y).Length)
+                w.Write(octets)
+            Next
+        End Using
+    End Sub
 
     ''' <summary>Dépose des fichiers sur la fenêtre (DragDrop)</summary>
     Sub Deposer(ByVal f As Form, ByVal ParamArray fichiers() As String)
@@ -51,4 +86,11 @@ Module Outils
         d.SetFileDropList(liste)
         Appel(f, "OnDragDrop", New DragEventArgs(d, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
+
+    ''' <summary>Peint un contrôle dans une image (comme à l'écran)</summary>
+    Function Rendu(ByVal c As Control) As Bitmap
+        Dim b As New Bitmap(Math.Max(1, c.Width), Math.Max(1, c.Height))
+        c.DrawToBitmap(b, New Rectangle(0, 0, b.Width, b.Height))
+        Return b
+    End Function
 End Module
