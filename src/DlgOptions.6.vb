@@ -88,6 +88,8 @@ Partial Public Class DlgOptions
     End Sub
 
     Private Sub ChoixSite() Handles CboSite.SelectedIndexChanged
+        ' Removing the selected entry leaves no selection for a moment.
+        If CboSite.SelectedIndex < 0 Then Return
         ' The trailing entry starts a new, blank site and lets a name be typed.
         If CboSite.SelectedIndex >= sites.Count Then
             CboSite.DropDownStyle = ComboBoxStyle.DropDown
@@ -223,6 +225,7 @@ Partial Public Class DlgOptions
     End Sub
 
     Private Sub ChoixObjectif() Handles CboObjectif.SelectedIndexChanged
+        If CboObjectif.SelectedIndex < 0 Then Return
         ' The trailing entry starts a new, blank lens profile.
         If CboObjectif.SelectedIndex >= objectifs.Count Then
             CboObjectif.DropDownStyle = ComboBoxStyle.DropDown

@@ -1,0 +1,149 @@
+''' <summary>Boîte des options : chaque page, puis OK, Appliquer et Annuler</summary>
+Public Class OptionsTests
+
+    Private Function Fichier(ByVal ParamArray lignes() As String) As String
+        Dim p As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(p, lignes)
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub SitesChargesModifiesEffacesEtEnregistres()
+        Dim f = Fenetre()
+        f.fichsites = Fichier("SiteName,Description,Latitude,Longitude,Altitude,Declination,TimeZone",
+                              """Lausanne"",""forêt"",46.52,6.63,500,2,""Nowhere""", """Quito"","""",-0.2,-78.5,2800,0,""""")
+        Dim d = Options(1)
+        Assert.Equal(3, d.CboSite.Items.Count)
+        d.CboSite.SelectedIndex = 0
+        Assert.Equal(46.52D, d.NumLatit.Value) : Assert.Equal(31, d.NumLatitMin.Value) : Assert.Equal(2D, d.NumDecli.Value)
+        d.NumLatitDeg.Value = 47
+        Assert.Equal(47.52D, d.NumLatit.Value)
+        d.CboSite.SelectedIndex = 2
+        Assert.Equal(ComboBoxStyle.DropDown, d.CboSite.DropDownStyle)
+        d.BtnEffaceSite.PerformClick()
+        Assert.Equal(3, d.CboSite.Items.Count)
+        d.CboSite.SelectedIndex = 1 : d.BtnEffaceSite.PerformClick()
+        Assert.Equal(2, d.CboSite.Items.Count)
+        f.fichsites = IO.Path.GetTempPath() & IO.Path.GetRandomFileName()
+        d.BtnSauveSite.PerformClick()
+        Dim l() As String = IO.File.ReadAllLines(f.fichsites)
+        Assert.Equal(2, l.Length) : Assert.StartsWith("""Lausanne"",""forêt"",47.52", l(1))
+        d.CboSite.SelectedIndex = 0 : d.BtnOK.PerformClick()
+        Assert.Equal("Lausanne", f.station.nom) : Assert.Equal(47.52F, f.station.latit, 3)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectifsEtGrapheDeLObjectif()
+        Dim f = Fenetre()
+        f.fichobj = Fichier("LensName,Description,MaxAngle,Coefficients", """Court"","""",90.0,0,0.6", """Long"",""x"",80.0,0,0.6,0.05")
+        Dim d = Options(2)
+        Assert.Equal(New Object() {"linear", "Court", "Long", f.ch(109) & "..."}, d.CboObjectif.Items.Cast(Of Object).ToArray)
+        d.CboObjectif.SelectedIndex = 2
+        Assert.Equal(80D, d.NumAngle.Value) : Assert.Equal(80, d.BarAngle.Value) : Assert.Equal("0.05", d.TxtA2.Text)
+        d.ImgGeom.Image = New Bitmap(4, 4)
+        Dim b As Bitmap = Rendu(d.ImgGeom)
+        Assert.NotNull(d.ImgGeom.Image)
+        Dim rouges As Integer = 0
+        For x As Integer = 0 To b.Width - 1
+            For y As Integer = 0 To b.Height - 1
+                If b.GetPixel(x, y).ToArgb = Color.Red.ToArgb Then rouges += 1
+            Next
+        Next
+        Assert.True(rouges > 50)
+        d.BtnAppliquer.PerformClick()
+        Assert.Equal("Long", f.obj.nom) : Assert.Equal("Long", f.TxtObjectif.Text)
+        d.CboObjectif.SelectedIndex = 3 : d.BtnEffaceObj.PerformClick()
+        Assert.Equal(4, d.CboObjectif.Items.Count)
+        d.Close()
+        d = Options(2)
+        Assert.Equal(TimeZoneInfo.GetSystemTimeZones.Count, Ctl(Of ComboBox)(d, "CboFuseau").Items.Count)
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PonderationsEtApercus()
+        Dim f = Fenetre()
+        Dim d = Options(3)
+        Dim echantillon As New Bitmap(8, 8)
+        Using g As Graphics = Graphics.FromImage(echantillon)
+            g.Clear(Color.FromArgb(200, 100, 50))
+        End Using
+        d.BtnRGB.Image = echantillon : Appel(d, "ImageTest")
+        d.BtnOeil.PerformClick()
+        Assert.Equal(30D, d.NumRouge.Value) : Assert.Equal(59D, d.NumVert.Value) : Assert.Equal(11D, d.NumBleu.Value)
+        Assert.Equal(30, d.CurRouge.Value)
+        Assert.Equal(124, CInt(CType(d.BtnGris.Image, Bitmap).GetPixel(3, 3).R))
+        d.CurBleu.Value = 100 : d.CurRouge.Value = 0 : d.CurVert.Value = 0
+        Assert.Equal(100D, d.NumBleu.Value)
+        Assert.Equal(50, CInt(CType(d.BtnGris.Image, Bitmap).GetPixel(3, 3).R))
+        Assert.Equal(0, CInt(CType(d.BtnNB.Image, Bitmap).GetPixel(3, 3).R))
+        d.BtnOK.PerformClick()
+        Assert.Equal(100S, f.prouge + f.pvert + f.pbleu) : Assert.Equal(100S, f.pbleu)
+        Assert.Equal("0 R + 0 G + 100 B", f.TxtCouleurs.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SeuilLaiEtLumiere()
+        Dim f = Fenetre()
+        Dim d = Options(4)
+        d.CurSeuilMan.Value = 100
+        Assert.Equal(100D, d.NumSeuilMan.Value)
+        d.SelSeuilAuto.Checked = True
+        Assert.False(d.NumSeuilMan.Enabled) : Assert.True(d.NumSeuilMin.Enabled)
+        d.SelSeuilRC.Checked = True
+        d.OptIsf.Checked = False
+        Assert.False(Ctl(Of GroupBox)(d, "GrpIsf").Enabled)
+        d.OptMiller.Checked = True : d.OptLAI2000.Checked = False : d.OptLang.Checked = True : d.OptGonsamo.Checked = False
+        d.OptNorman.Checked = False : d.OptNormanVert.Checked = False
+        d.OptLum.Checked = False
+        d.DomPas.SelectedIndex = 8
+        Ctl(Of RadioButton)(d, "SelLegal").Checked = True
+        d.BtnAppliquer.PerformClick()
+        Assert.Equal(CByte(2), f.modeseuil) : Assert.Equal(CByte(1), f.methseuil) : Assert.Equal(CByte(100), f.seuildef)
+        Assert.False(f.calcisf) : Assert.False(f.calclum)
+        Assert.Equal(1 + 4 + 32 + 128, f.isfmeth)
+        Assert.Equal(30S, f.pasmin) : Assert.Equal(2S, f.typeheure)
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CouronneDessineeEtTransmise()
+        Dim f = Fenetre()
+        f.arb = New Global.Hemisfer.Arbre : f.arb.section = 1
+        Dim d = Options(6)
+        Assert.Equal(1, d.CboInf.SelectedIndex)
+        d.OptCouronne.Checked = True
+        Assert.False(d.OptIsf.Checked)
+        d.NumLongSection.Value = 4 : d.NumDPDV.Value = 3 : d.NumAzPDV.Value = 90
+        Assert.Equal(0D, d.NumNord.Value) : Assert.Equal(3D, d.NumEst.Value)
+        For Each img As PictureBox In {d.ImgPlan, d.ImgProfil}
+            Dim b As Bitmap = Rendu(img), verts As Integer = 0
+            For x As Integer = 0 To b.Width - 1
+                For y As Integer = 0 To b.Height - 1
+                    If b.GetPixel(x, y).ToArgb = Color.DarkGreen.ToArgb Then verts += 1
+                Next
+            Next
+            Assert.True(verts > 20)
+        Next
+        d.BtnOK.PerformClick()
+        Assert.True(f.sfarbre) : Assert.Equal(CByte(1), f.arb.section) : Assert.Equal(2.0F, f.arb.dlon)
+        Assert.Equal(3.0F, f.arb.pdv.y, 3)
+    End Sub
+
+    <Fact>
+    Public Sub ResultatsEtAnnulation()
+        Dim f = Fenetre()
+        f.jeu = System.Text.Encoding.ASCII
+        Dim d = Options(8)
+        Assert.True(d.SelUnique.Checked) : Assert.True(d.SelAnsi.Checked)
+        d.SelMult.Checked = True
+        Assert.True(d.TxtExtIsf.Visible) : Assert.False(d.TxtFichierIsf.Visible)
+        d.TxtExtIsf.Text = "res"
+        d.BtnAppliquer.PerformClick()
+        Assert.True(f.resmult) : Assert.Equal("*.res", f.TxtFichIsf.Text)
+        d.NumRouge.Value = 10
+        d.BtnAnnuler.PerformClick()
+        Assert.Equal(33S, f.prouge)
+    End Sub
+
+End Class
