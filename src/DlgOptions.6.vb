@@ -154,7 +154,8 @@ Partial Public Class DlgOptions
     Private Sub ValideSite() Handles CboSite.Validated, BtnFauxOK.Click
         ' Runs when the typed name is confirmed.
         If CboSite.Text = "" Then Return
-        If CboSite.SelectedIndex = -1 Then
+        ' A name typed over the trailing entry may leave that entry selected (Mono).
+        If CboSite.SelectedIndex = -1 Or CboSite.SelectedIndex = CboSite.Items.Count - 1 Then
             ' A name that already exists selects that entry instead of adding a duplicate.
             For Each s As Object In CboSite.Items
                 If CboSite.Text = s Then
@@ -284,7 +285,7 @@ Partial Public Class DlgOptions
 
     Private Sub ValideObj() Handles CboObjectif.Validated, BtnFauxOK.Click
         If CboObjectif.Text = "" Then Return
-        If CboObjectif.SelectedIndex = -1 Then
+        If CboObjectif.SelectedIndex = -1 Or CboObjectif.SelectedIndex = CboObjectif.Items.Count - 1 Then
             For Each s As Object In CboObjectif.Items
                 If CboObjectif.Text = s Then
                     CboObjectif.SelectedItem = s
