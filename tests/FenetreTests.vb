@@ -248,4 +248,19 @@ Public Class FenetreTests
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Zalrirex\Hemisfer", False)
     End Sub
 
+    <Fact>
+    Public Sub DefilerEtRedimensionner()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(1)
+        Deposer(f, d & "photo0.png")
+        For i As Integer = 1 To 4 : f.BtnZoomPlus.PerformClick() : Next
+        Assert.True(f.DefX.Visible)
+        Assert.NotEqual(Color.Black.ToArgb, CType(f.Cadre.Image, Bitmap).GetPixel(0, 0).ToArgb)
+        f.DefX.Value = 0 : f.DefY.Value = 0
+        Appel(f.DefX, "OnScroll", New ScrollEventArgs(ScrollEventType.EndScroll, 0))
+        Assert.Equal(Color.Black.ToArgb, CType(f.Cadre.Image, Bitmap).GetPixel(0, 0).ToArgb)
+        f.Width += 300 : f.Height += 300
+        Assert.Equal(f.Cadre.Image.Size, f.Cadre.ClientSize)
+    End Sub
+
 End Class

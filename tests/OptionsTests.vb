@@ -43,15 +43,8 @@ Public Class OptionsTests
         d.CboObjectif.SelectedIndex = 2
         Assert.Equal(80D, d.NumAngle.Value) : Assert.Equal(80, d.BarAngle.Value) : Assert.Equal("0.05", d.TxtA2.Text)
         d.ImgGeom.Image = New Bitmap(4, 4)
-        Dim b As Bitmap = Rendu(d.ImgGeom)
+        Assert.True(Compte(d.ImgGeom, Color.Red) > 50)
         Assert.NotNull(d.ImgGeom.Image)
-        Dim rouges As Integer = 0
-        For x As Integer = 0 To b.Width - 1
-            For y As Integer = 0 To b.Height - 1
-                If b.GetPixel(x, y).ToArgb = Color.Red.ToArgb Then rouges += 1
-            Next
-        Next
-        Assert.True(rouges > 50)
         d.BtnAppliquer.PerformClick()
         Assert.Equal("Long", f.obj.nom) : Assert.Equal("Long", f.TxtObjectif.Text)
         d.CboObjectif.SelectedIndex = 3 : d.BtnEffaceObj.PerformClick()
@@ -118,15 +111,8 @@ Public Class OptionsTests
         Assert.False(d.OptIsf.Checked)
         d.NumLongSection.Value = 4 : d.NumDPDV.Value = 3 : d.NumAzPDV.Value = 90
         Assert.Equal(0D, d.NumNord.Value) : Assert.Equal(3D, d.NumEst.Value)
-        For Each img As PictureBox In {d.ImgPlan, d.ImgProfil}
-            Dim b As Bitmap = Rendu(img), verts As Integer = 0
-            For x As Integer = 0 To b.Width - 1
-                For y As Integer = 0 To b.Height - 1
-                    If b.GetPixel(x, y).ToArgb = Color.DarkGreen.ToArgb Then verts += 1
-                Next
-            Next
-            Assert.True(verts > 20)
-        Next
+        Assert.True(Compte(d.ImgPlan, Color.DarkGreen) > 20)
+        Assert.True(Compte(d.ImgProfil, Color.DarkGreen) > 20)
         d.BtnOK.PerformClick()
         Assert.True(f.sfarbre) : Assert.Equal(CByte(1), f.arb.section) : Assert.Equal(2.0F, f.arb.dlon)
         Assert.Equal(3.0F, f.arb.pdv.y, 3)

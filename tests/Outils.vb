@@ -93,4 +93,14 @@ Module Outils
         c.DrawToBitmap(b, New Rectangle(0, 0, b.Width, b.Height))
         Return b
     End Function
+
+    ''' <summary>Nombre de pixels d'une couleur dans le rendu d'un contrôle</summary>
+    Function Compte(ByVal c As Control, ByVal couleur As Color) As Integer
+        Dim b As Bitmap = Rendu(c)
+        For x As Integer = 0 To b.Width - 1
+            For y As Integer = 0 To b.Height - 1
+                If b.GetPixel(x, y).ToArgb = couleur.ToArgb Then Compte += 1
+            Next
+        Next
+    End Function
 End Module
