@@ -116,7 +116,7 @@ Partial Public Class Hemisfer
                     ttan = 0.01721420632103996 * (it - 1)
                     ' Solar declination in radians for each day, as a Fourier series in the
                     ' year angle.
-                    tantetan(it) = CSng(0.006918 - 0.399912 * Math.Cos(ttan) + 0.070257 * Math.Sin(ttan) - 0.006758 * Math.Cos(2 * ttan) + 0.000907 * Math.Sin(2 * ttan) - 0.002697 * Math.Cos(3 * ttan) + 0.00148 * Math.Sin(3 * ttan))
+                    tantetan(it) = CSng(Heures.DeclinSolaire(ttan))
                 Next
             End If
             If (calclum And station.CoordDef()) Or calcisf Or sfarbre Then

@@ -26,7 +26,7 @@ Partial Public Class Hemisfer
                     ByVal bpeff(,) As Single, ByVal betas(,) As Single, ByVal phis(,) As Single, _
                     ByVal tdh As Single, ByVal tdn As Single, ByVal dnhpot As Single)
         Dim sign As String = "", bm As System.IO.StreamWriter
-        Dim sep As String, s As String, ts As String, tsd As String, d As Date, dath As Date
+        Dim sep As String, s As String, ts As String, tsd As String
         Dim nzp As Short, pm As Short, nzd As Short, nzh As Short, m As Short, ieb As Short, imois As Short, aeb(11) As Short
         Dim phisr As Single, decsol As Single, tsr As Single, Ddj As Single, Ev As Single, ph As Single
         Dim dsc As Single, gp As Single, phis0 As Single, betas0 As Single, angssolm As Single
@@ -49,9 +49,6 @@ Partial Public Class Hemisfer
         aeb(0) = 31 : aeb(1) = 59 : aeb(2) = 90 : aeb(3) = 120 : aeb(4) = 151 : aeb(5) = 181 : aeb(6) = 212 : aeb(7) = 243
         aeb(8) = 273 : aeb(9) = 304 : aeb(10) = 334 : aeb(11) = 365
         ieb = 0
-        ' The noon of 31 December of the previous year, so that adding nzp days lands on day nzp
-        ' of the chosen year. Noon is used for the daylight-saving test.
-        dath = New Date(DatDate.Value.Year - 1, 12, 31, 12, 0, 0)
         AfficheEtat(ch(313))
         ' A section header for the INI format, written only when there is one file per image.
         If resmult And UCase(extlum) = "INI" Then sign = "[Results]" & vbNewLine
@@ -112,18 +109,7 @@ Partial Public Class Hemisfer
                 If nzp > nzh Then
                     ' The day angle is 2π/365 per day, starting at 0 on day 1.
                     phisr = 0.01721420632103996 * (nzp - 1)
-                    d = DateAdd(DateInterval.Day, nzp, dath)
-                    tsr = 0.0!
-                    ' tsr is in minutes: the zone's base UTC offset, plus 60 for daylight saving
-                    ' when typeheure is 2.
-                    If typeheure > 1 Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes
-                    If fuseau.IsDaylightSavingTime(d) And typeheure = 2 And fuseau.SupportsDaylightSavingTime Then tsr += 60
-                    ' Longitude is worth 4 minutes per degree.
-                    If typeheure > 1 Then tsr -= station.longit * 4
-                    ' The equation of time is turned from radians to degrees, then to minutes at 4
-                    ' per degree.
-                    If typeheure <> 1 Then tsr += Trigo.Degres(Heures.EqTemps(phisr)) * 4
-                    tsr = Math.Round(tsr)
+                    tsr = Math.Round(DecalSolaire(nzp, DatDate.Value.Year))
                     ' A seasonal cosine with a 365-day period, peaking on day jmaxb, turned from
                     ' percent to a fraction. For example, tatmbn 70 and tamplib 5 on day jmaxb
                     ' give 0.75.
@@ -132,7 +118,7 @@ Partial Public Class Hemisfer
                     If corbar Then Edn *= (1 - Ebn ^ Atmos.Barometre(station.alt)) / (1 - Ebn)
                     Kn = Atmos.Turbidite(Edn)
                     ' Series in the day angle giving the solar declination in radians.
-                    decsol = 0.006918 - 0.399912 * Math.Cos(phisr) + 0.070257 * Math.Sin(phisr) - 0.006758 * Math.Cos(2 * phisr) + 0.000907 * Math.Sin(2 * phisr) - 0.002697 * Math.Cos(3 * phisr) + 0.00148 * Math.Sin(3 * phisr)
+                    decsol = Heures.DeclinSolaire(phisr)
                     ' The end-of-period flag from the previous day makes this day the first of a
                     ' new period, and nzd keeps it for the output line. Because finpas is only
                     ' reset here, every step of a period's last day is written out. So each slot i

@@ -178,19 +178,29 @@ Partial Public Class Hemisfer
         Return pt
     End Function
 
-    ''' <summary>Minutes entre l'heure affichée et le temps solaire vrai (comme EcritLum)</summary>
+    ''' <summary>Minutes entre l'heure affichée (typeheure) et le temps solaire vrai, au jour donné de l'année</summary>
     Private Function DecalSolaire(ByVal jour As Integer, ByVal annee As Integer) As Single
-        Dim tsr As Single = 0, d As Date = New Date(annee, 1, 1, 12, 0, 0).AddDays(jour - 1)
-        If typeheure > 1 Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes - station.longit * 4
-        If typeheure = 2 AndAlso fuseau.SupportsDaylightSavingTime AndAlso fuseau.IsDaylightSavingTime(d) Then tsr += 60
-        If typeheure <> 1 Then tsr += Trigo.Degres(Heures.EqTemps(0.01721420632103996 * (jour - 1))) * 4
+        Dim phisr As Single = 0.01721420632103996 * (jour - 1)
+        ' The noon of 31 December of the previous year, so that adding jour days lands on day jour
+        ' of the chosen year. Noon is used for the daylight-saving test.
+        Dim d As Date = DateAdd(DateInterval.Day, jour, New Date(annee - 1, 12, 31, 12, 0, 0))
+        Dim tsr As Single = 0.0!
+        ' tsr is in minutes: the zone's base UTC offset, plus 60 for daylight saving
+        ' when typeheure is 2.
+        If typeheure > 1 Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes
+        If fuseau.IsDaylightSavingTime(d) And typeheure = 2 And fuseau.SupportsDaylightSavingTime Then tsr += 60
+        ' Longitude is worth 4 minutes per degree.
+        If typeheure > 1 Then tsr -= station.longit * 4
+        ' The equation of time is turned from radians to degrees, then to minutes at 4
+        ' per degree.
+        If typeheure <> 1 Then tsr += Trigo.Degres(Heures.EqTemps(phisr)) * 4
         Return tsr
     End Function
 
     ''' <summary>Soleil au jour donné et à la minute m de temps solaire vrai ; Faux sous l'horizon</summary>
     Private Function PointSoleil(ByVal jour As Integer, ByVal m As Single, ByRef pt As Point) As Boolean
         Dim phisr As Double = 0.01721420632103996 * (jour - 1)
-        Dim decsol As Double = 0.006918 - 0.399912 * Math.Cos(phisr) + 0.070257 * Math.Sin(phisr) - 0.006758 * Math.Cos(2 * phisr) + 0.000907 * Math.Sin(2 * phisr) - 0.002697 * Math.Cos(3 * phisr) + 0.00148 * Math.Sin(3 * phisr)
+        Dim decsol As Double = Heures.DeclinSolaire(phisr)
         Dim lat As Double = Trigo.Radians(station.latit), ah As Double = (m - 720) * Math.PI / 720
         Dim cz As Double = Math.Sin(lat) * Math.Sin(decsol) + Math.Cos(lat) * Math.Cos(decsol) * Math.Cos(ah)
         Dim zen As Double = Math.Acos(Math.Max(-1, Math.Min(1, cz)))

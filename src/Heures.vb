@@ -17,6 +17,11 @@ Public Module Heures
                       - 0.014615 * Math.Cos(2 * phi) - 0.040849 * Math.Sin(2 * phi)))
     End Function
 
+    '''<summary>Déclinaison du soleil en radians, série en l'angle du jour 2π(n-1)/365</summary>
+    Public Function DeclinSolaire(ByVal phi As Double) As Double
+        Return 0.006918 - 0.399912 * Math.Cos(phi) + 0.070257 * Math.Sin(phi) - 0.006758 * Math.Cos(2 * phi) + 0.000907 * Math.Sin(2 * phi) - 0.002697 * Math.Cos(3 * phi) + 0.00148 * Math.Sin(3 * phi)
+    End Function
+
     '''<summary>Identifiant de fuseau horaire valable sur ce système (sinon le fuseau local)</summary>
     Public Function IdFuseau(ByVal nom As String) As String
         If Not String.IsNullOrEmpty(nom) Then
