@@ -123,8 +123,8 @@ Partial Class DlgOptions
         OptPosSol.Checked = Hemisfer.incpossol
 
         ' Pas de calcul
-        DomPas.Items.Clear()
-        DomPasAn.Items.Clear()
+        DomPas.SelectedIndex = -1 : DomPas.Items.Clear()
+        DomPasAn.SelectedIndex = -1 : DomPasAn.Items.Clear()
         For Each p As Short In minutes
             If p < 60 Then
                 DomPas.Items.Add(p & " min")

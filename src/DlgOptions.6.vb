@@ -190,7 +190,9 @@ Partial Public Class DlgOptions
     End Sub
 
     Private Sub SauveSites() Handles BtnSauveSite.Click
-        ' An existing file is overwritten only after the user answers Yes.
+        ' Without a sites file that lists a site, the user's copy in the application data folder
+        ' is written. An existing file is overwritten only after the user answers Yes.
+        If IsNothing(Hemisfer.fichsites) Then Hemisfer.fichsites = Hemisfer.appdata & "Sites.csv"
         If File.Exists(Hemisfer.fichsites) Then
             Dim rep As DialogResult = MessageBox.Show(Hemisfer.fichsites & ":" & vbCrLf & Hemisfer.ch(510), "", MessageBoxButtons.YesNo)
             If rep = DialogResult.No Then Return

@@ -192,8 +192,8 @@ Partial Public Class DlgOptions
     '''<summary>Formes de la couronne affichée : partie inférieure et supérieure, origine à la jonction</summary>
     Private Function FormesCouronne() As Forme3d()
         Dim lon As Single = NumLongSection.Value / 2, lar As Single = NumLargSection.Value / 2
-        Return {New Forme3d(CboSection.SelectedIndex, CboInf.SelectedIndex, lon, lar, -NumHInf.Value),
-                New Forme3d(CboSection.SelectedIndex, CboSup.SelectedIndex, lon, lar, NumHSup.Value)}
+        Return {New Forme3d(CboSection.SelectedIndex, Math.Max(CboInf.SelectedIndex, 0), lon, lar, -NumHInf.Value),
+                New Forme3d(CboSection.SelectedIndex, Math.Max(CboSup.SelectedIndex, 0), lon, lar, NumHSup.Value)}
     End Function
 
     Private Sub DessinPlan(ByVal sender As Object, ByVal e As PaintEventArgs) Handles ImgPlan.Paint

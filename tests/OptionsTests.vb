@@ -35,6 +35,17 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub SansSiteConnuLesSitesVontDansLeDossierDeLUtilisateur()
+        Dim f = Fenetre()
+        f.appdata = Dossier(0)
+        Dim d = Options(1)
+        d.CboSite.Text = "Neuf" : d.BtnFauxOK.PerformClick()
+        Assert.Empty(Messages(Sub() d.BtnSauveSite.PerformClick()))
+        Assert.StartsWith("""Neuf""", IO.File.ReadAllLines(f.appdata & "Sites.csv")(1))
+        d.Close()
+    End Sub
+
+    <Fact>
     Public Sub ObjectifsEtGrapheDeLObjectif()
         Dim f = Fenetre()
         f.fichobj = Fichier("LensName,Description,MaxAngle,Coefficients", """Court"","""",90.0,0,0.6", """Long"",""x"",80.0,0,0.6,0.05")
@@ -116,6 +127,32 @@ Public Class OptionsTests
         d.BtnOK.PerformClick()
         Assert.True(f.sfarbre) : Assert.Equal(CByte(1), f.arb.section) : Assert.Equal(2.0F, f.arb.dlon)
         Assert.Equal(3.0F, f.arb.pdv.y, 3)
+    End Sub
+
+    <Fact>
+    Public Sub UneNouvelleOuvertureReprendLesValeursDuProgramme()
+        Dim f = Fenetre()
+        Dim d = Options(4)
+        'ShowDialog montre la même boîte à chaque fois : son Load repasse sur des listes déjà remplies
+        d.Hide() : f.pasmin = 30 : f.numopt = 1
+        Appel(d, "OnLoad", EventArgs.Empty)
+        Assert.Equal(8, d.DomPas.SelectedIndex)
+        Assert.Equal(0, Ctl(Of TabControl)(d, "TabOptions").SelectedIndex)
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChaqueSectionRedessineLaCouronne()
+        Fenetre()
+        Dim d = Options(6)
+        d.OptCouronne.Checked = True
+        'Sous Mono, le plan se peint dès que la forme inférieure change, l'autre liste encore vide
+        AddHandler d.CboInf.SelectedIndexChanged, Sub() Rendu(d.ImgPlan)
+        For i As Integer = d.CboSection.Items.Count - 1 To 0 Step -1
+            d.CboSection.SelectedIndex = i
+            Assert.True(Compte(d.ImgPlan, Color.DarkGreen) > 20)
+        Next
+        d.Close()
     End Sub
 
     <Fact>

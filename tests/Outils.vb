@@ -87,6 +87,23 @@ Module Outils
         Appel(f, "OnDragDrop", New DragEventArgs(d, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
+    ''' <summary>Textes des boîtes de message ouvertes pendant l'action, fermées aussitôt</summary>
+    Function Messages(ByVal action As Action) As List(Of String)
+        Dim textes As New List(Of String), t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each b As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                   If b.GetType.Name = "MessageBoxForm" Then textes.Add(Lire(b, "msgbox_text")) : b.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+        Return textes
+    End Function
+
     ''' <summary>Peint un contrôle dans une image (comme à l'écran)</summary>
     Function Rendu(ByVal c As Control) As Bitmap
         Dim b As New Bitmap(Math.Max(1, c.Width), Math.Max(1, c.Height))
