@@ -52,4 +52,8 @@ Public Class DlgEnreg
         Me.Close()
     End Sub
 
+    Private Sub Aide() Handles BtnAide.Click
+        Help.ShowHelp(Me, Hemisfer.HlpAide.HelpNamespace)
+    End Sub
+
 End Class

@@ -13,6 +13,7 @@ Partial Public Class Hemisfer
         fichier = dossierpar & ensembleimg(n)
         Try
             orig = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(fichier)))
+            taille = orig.Size
         Catch ex As Exception
             dib = Nothing : taille = New Size(0, 0) : Cadre.Image = Nothing
             MsgBox(fichier & vbCrLf & MajIn(ch(IIf(TypeOf ex Is IO.IOException, 511, 501))))
@@ -32,7 +33,6 @@ Partial Public Class Hemisfer
             End Try
         End If
 
-        taille = orig.Size
         rect = New Rectangle(0, 0, taille.Width, taille.Height)
         bpporig = Image.GetPixelFormatSize(orig.PixelFormat)
         Select Case orig.PixelFormat

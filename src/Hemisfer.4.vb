@@ -127,7 +127,7 @@ Partial Public Class Hemisfer
             ' The ring count must be clamped before it is used to cap the ring angle.
             If na < 1 Or na > 90 Then na = 5
             texte = hk.GetValue("ringangle", "") 'Ouverture angulaire
-            If texte <> "" Then da = CInt(texte)
+            If texte <> "" Then da = EnSimple(texte)
             If da < 1 Then da = 1
             ' This keeps na × da within 90 degrees, e.g. na = 7 gives Int(128.57)/10 = 12.8.
             If da > Int(900 / na) / 10 Then da = Int(900 / na) / 10

@@ -705,6 +705,7 @@ Partial Public Class Hemisfer
                     param = False
                     paramdate = False
                     fichierini = ""
+                    paramodif = False
                     ChargeImage(1)
                     AfficheImage(typeimg)
                     AfficheNombres()

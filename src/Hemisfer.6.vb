@@ -99,6 +99,7 @@ Partial Public Class Hemisfer
             NumSecteurs.Value = 6 * na - 3
         Else
             NumSecteurs.Enabled = True
+            NumSecteurs.Value = nz
         End If
 
         ' With several results, only the extensions of the associated files are shown.
@@ -219,9 +220,9 @@ Partial Public Class Hemisfer
     End Sub
 
     Private Sub TailleFenetre() Handles Me.Resize
-        ' TailleCadre sets the zoom and the place before TestDefil lays out the scrollbars, and
-        ' the image is redrawn last.
-        If nbimages > 0 Then TailleCadre(1) : TestDefil() : AfficheImage(modeaff)
+        ' TailleCadre sets the zoom before AdapTaille takes its scale and lays out the scrollbars,
+        ' and the image is redrawn last.
+        If nbimages > 0 Then TailleCadre(1) : AdapTaille() : AfficheImage(modeaff)
     End Sub
 
     ' calcule la palette en noir et blanc

@@ -466,7 +466,7 @@ Partial Public Class Hemisfer
         ' Array.Sort puts the empty slot first, so it stays at index 0.
         If ordrefi Then Array.Sort(ensembleimg)
 
-        param = False : paramdate = False : fichierini = ""
+        param = False : paramdate = False : fichierini = "" : paramodif = False
         ChargeImage(1)
         AfficheImage(typeimg)
         AfficheNombres()

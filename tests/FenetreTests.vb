@@ -45,6 +45,29 @@ Public Class FenetreTests
     End Sub
 
     <Fact>
+    Public Sub UnFichierQuiNEstPasUneImageEstSignale()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(1)
+        IO.File.WriteAllText(d & "notapicture.jpg", "texte")
+        Dim textes = Messages(Sub() Deposer(f, d & "notapicture.jpg", d & "photo0.png"))
+        Assert.EndsWith("notapicture.jpg" & vbCrLf & f.MajIn(f.ch(501)), Assert.Single(textes))
+        Assert.Null(f.Cadre.Image)
+        f.BtnSuivant.PerformClick()
+        Assert.Equal("2 / 2", f.TxtNumero.Text) : Assert.NotNull(f.Cadre.Image)
+    End Sub
+
+    <Fact>
+    Public Sub UnNouveauLotNHeritePasDesModifications()
+        Dim f = Fenetre()
+        Deposer(f, Dossier(1) & "photo0.png")
+        f.NumX.Value = 80
+        Dim d As String = Dossier(2)
+        Deposer(f, d & "photo0.png", d & "photo1.png")
+        f.BtnSuivant.PerformClick()
+        Assert.Empty(IO.Directory.GetFiles(d, "*.ini"))
+    End Sub
+
+    <Fact>
     Public Sub LesVuesCouleurGrisEtNoirEtBlanc()
         Dim f = Fenetre()
         Dim d As String = Dossier(1)
@@ -239,12 +262,14 @@ Public Class FenetreTests
     Public Sub QuitterPuisRedemarrerGardeLesReglages()
         Dim f = Fenetre()
         f.Left = 37 : f.MnuGardeZoom.PerformClick() : f.prouge = 20
+        f.NumSecteurs.Value = 8 : f.NumLargAn.Value = 12.5D
         f.MnuQuitter.PerformClick()
         Assert.True(f.IsDisposed)
         Dim g As Global.Hemisfer.Hemisfer = Global.Hemisfer.My.MyProject.Forms.Hemisfer
         g.Show() : Application.DoEvents()
         Assert.Equal(37, g.Left) : Assert.True(Lire(g, "garderzoom")) : Assert.Equal(20S, g.prouge)
         Assert.Equal(5S, Lire(g, "na")) : Assert.Equal(500, g.NumRayon.Maximum)
+        Assert.Equal(8D, g.NumSecteurs.Value) : Assert.Equal(12.5D, g.NumLargAn.Value)
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Zalrirex\Hemisfer", False)
     End Sub
 
@@ -261,6 +286,19 @@ Public Class FenetreTests
         Assert.Equal(Color.Black.ToArgb, CType(f.Cadre.Image, Bitmap).GetPixel(0, 0).ToArgb)
         f.Width += 300 : f.Height += 300
         Assert.Equal(f.Cadre.Image.Size, f.Cadre.ClientSize)
+    End Sub
+
+    <Fact>
+    Public Sub AgrandirLaFenetreAgranditLImage()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(0)
+        Using b As New Bitmap(800, 800)
+            b.Save(d & "grande.png", Imaging.ImageFormat.Png)
+        End Using
+        Deposer(f, d & "grande.png")
+        Assert.Equal(0.5F, Lire(f, "zoomreel"))
+        f.Width = 1240 : f.Height = 980
+        Assert.Equal("1 X", f.TxtZoom.Text) : Assert.Equal(1.0F, Lire(f, "zoomreel"))
     End Sub
 
 End Class
