@@ -167,10 +167,10 @@ Partial Public Class Hemisfer
                                 suri = incl0
                             End If
                             ' -Int(-x) is a ceiling. A zenith of 12.3° with da=5 gives 2.46,
-                            ' so the pixel lands in ring 3. The ring can exceed na when the
-                            ' threshold table is longer, so the counts below check img <= na.
+                            ' so the pixel lands in ring 3. A pixel past ring na keeps a ring
+                            ' above na, so the counts below, which check img <= na, leave it out.
                             img = -Int(Trigo.Degres(-incl0 / da))
-                            If img > Math.Max(na, seuil.Length - 1) Then img = Math.Max(na, seuil.Length - 1)
+                            If img > Math.Max(na + 1, seuil.Length - 1) Then img = Math.Max(na + 1, seuil.Length - 1)
                             If img < 1 Then img = 1
                             ' imag and imp are 1° bins of zenith and incidence, clamped to
                             ' 1..90.

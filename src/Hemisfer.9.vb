@@ -317,8 +317,9 @@ Partial Public Class Hemisfer
     Private Function ClasserPixel(ByVal x As Short, ByVal y As Short, ByVal n As Short) As Byte
         Dim c As Color, tl As Short
 
-        ' Only mode 4 uses one threshold per ring; all other modes use seuil(0).
-        If modeseuil <> 4 Then n = 0
+        ' Only mode 4 uses one threshold per ring, the last one past the table; all other modes use
+        ' seuil(0).
+        If modeseuil <> 4 Then n = 0 Else n = Math.Min(n, seuil.Length - 1)
 
         Select Case bpp
             Case 24

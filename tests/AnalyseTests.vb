@@ -45,6 +45,19 @@ Public Class AnalyseTests
     End Sub
 
     <Fact>
+    Public Sub LeSiteNeChangePasLIndiceFoliaire()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(1)
+        Deposer(f, d & "photo0.png")
+        f.BtnAnalyse.PerformClick()
+        f.station = New Global.Hemisfer.SitePh("Lausanne", "", 46.5, 6.6) : f.ChoixFuseau()
+        f.BtnAnalyse.PerformClick()
+        Dim l As List(Of String()) = Lignes(d & "LAI.dat", "photo0.png")
+        'Les lignes de la seconde analyse suivent celles de la première, une par correction
+        Assert.Equal(l(0), l(l.Count \ 2))
+    End Sub
+
+    <Fact>
     Public Sub SurfaceFoliaireDeLaCouronne()
         Dim f = Fenetre()
         Dim d As String = Dossier(2)
