@@ -201,8 +201,11 @@ Partial Public Class DlgOptions
         Dim pdv As New Vecteur3d(NumNord.Value, NumEst.Value, 0)
         Dim ech As Single = 0.4 * ImgPlan.ClientSize.Width / Math.Max(Math.Max(formes(0).e.x, formes(0).e.y), pdv.Longueur)
         Dim c As New PointF(ImgPlan.ClientSize.Width / 2, ImgPlan.ClientSize.Height / 2)
-        Dim pts As New List(Of PointF)
-        For Each v As Vecteur3d In formes(1).Contour(New Vecteur3d(0, 0, 1000))(1)
+        Dim pts As New List(Of PointF), d As Vecteur3d = formes(1).e
+        Dim bord As List(Of Vecteur3d) = formes(1).Contour(New Vecteur3d(0, 0, 1000))(1)
+        'Contour ne trace que des bases elliptiques : une section rectangulaire est tracée par ses coins
+        If formes(1).b = 1 Then bord = New List(Of Vecteur3d) From {New Vecteur3d(d.x, d.y, 0), New Vecteur3d(-d.x, d.y, 0), New Vecteur3d(-d.x, -d.y, 0), New Vecteur3d(d.x, -d.y, 0), New Vecteur3d(d.x, d.y, 0)}
+        For Each v As Vecteur3d In bord
             v.RotationZ(Trigo.Radians(NumAzSection.Value))
             pts.Add(New PointF(c.X + v.y * ech, c.Y - v.x * ech))   'nord en haut, est à droite
         Next

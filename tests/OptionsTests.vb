@@ -148,10 +148,14 @@ Public Class OptionsTests
         d.OptCouronne.Checked = True
         'Sous Mono, le plan se peint dès que la forme inférieure change, l'autre liste encore vide
         AddHandler d.CboInf.SelectedIndexChanged, Sub() Rendu(d.ImgPlan)
+        Dim traits As New List(Of Integer)
         For i As Integer = d.CboSection.Items.Count - 1 To 0 Step -1
             d.CboSection.SelectedIndex = i
-            Assert.True(Compte(d.ImgPlan, Color.DarkGreen) > 20)
+            traits.Add(Compte(d.ImgPlan, Color.DarkGreen))
+            Assert.True(traits.Last > 20)
         Next
+        'Le rectangle et l'ellipse inscrite n'ont pas le même tour
+        Assert.True(traits(0) > traits(1))
         d.Close()
     End Sub
 
