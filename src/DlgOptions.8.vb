@@ -147,17 +147,13 @@ Partial Public Class DlgOptions
     End Sub
 
     '''<summary>Les curseurs et les champs numériques se suivent</summary>
-    Private Sub CurseurVersNum(ByVal sender As Object, ByVal e As EventArgs) Handles CurRouge.ValueChanged, CurVert.ValueChanged, CurBleu.ValueChanged, CurSeuilMin.ValueChanged, CurSeuilMan.ValueChanged, CurSeuilMax.ValueChanged
+    Private Sub SuivreCurseurOuNum(ByVal sender As Object, ByVal e As EventArgs) Handles CurRouge.ValueChanged, CurVert.ValueChanged, CurBleu.ValueChanged, CurSeuilMin.ValueChanged, CurSeuilMan.ValueChanged, CurSeuilMax.ValueChanged,
+            NumRouge.ValueChanged, NumVert.ValueChanged, NumBleu.ValueChanged, NumSeuilMin.ValueChanged, NumSeuilMan.ValueChanged, NumSeuilMax.ValueChanged
         If Not Created Then Return
-        For Each num As NumericUpDown In Controls.Find(sender.Name.Replace("Cur", "Num"), True)
-            If num.Value <> sender.Value Then num.Value = sender.Value
-        Next
-    End Sub
-
-    Private Sub NumVersCurseur(ByVal sender As Object, ByVal e As EventArgs) Handles NumRouge.ValueChanged, NumVert.ValueChanged, NumBleu.ValueChanged, NumSeuilMin.ValueChanged, NumSeuilMan.ValueChanged, NumSeuilMax.ValueChanged
-        If Not Created Then Return
-        For Each cur As TrackBar In Controls.Find(sender.Name.Replace("Num", "Cur"), True)
-            If cur.Value <> sender.Value Then cur.Value = sender.Value
+        Dim nom As String = sender.Name
+        'CurRouge suit NumRouge et inversement
+        For Each autre As Object In Controls.Find(If(nom.StartsWith("Cur"), "Num", "Cur") & nom.Substring(3), True)
+            If autre.Value <> sender.Value Then autre.Value = sender.Value
         Next
     End Sub
 

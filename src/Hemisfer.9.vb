@@ -317,8 +317,8 @@ Partial Public Class Hemisfer
     Private Function ClasserPixel(ByVal x As Short, ByVal y As Short, ByVal n As Short) As Byte
         Dim c As Color, tl As Short
 
-        ' Only mode 4 uses one threshold per ring, the last one past the table; all other modes use
-        ' seuil(0).
+        ' Only mode 4 uses one threshold per ring, and a ring past the table takes its last one; all
+        ' other modes use seuil(0).
         If modeseuil <> 4 Then n = 0 Else n = Math.Min(n, seuil.Length - 1)
 
         Select Case bpp
