@@ -434,6 +434,8 @@ Partial Class DlgOptions
         Next
         ' As with lenses, this last entry has no counterpart in sites.
         CboSite.Items.Add(Hemisfer.ch(133) & "...")
+        ' The refilled list raises no event: the choice and its fields start again from what is selected.
+        ChoixSite()
         ' Deletion is possible only while a site name is shown.
         BtnEffaceSite.Enabled = (CboSite.Text <> "")
         BtnSauveSite.Enabled = False

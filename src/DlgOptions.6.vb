@@ -88,10 +88,11 @@ Partial Public Class DlgOptions
     End Sub
 
     Private Sub ChoixSite() Handles CboSite.SelectedIndexChanged
-        ' Removing the selected entry leaves no selection for a moment.
-        If CboSite.SelectedIndex < 0 Then Return
-        ' The trailing entry starts a new, blank site and lets a name be typed.
-        If CboSite.SelectedIndex >= sites.Count Then
+        ' No selection (a list being refilled, or the selected entry removed) means no site.
+        If CboSite.SelectedIndex < 0 Then
+            sitechoisi = New SitePh("", "")
+            ' The trailing entry starts a new, blank site and lets a name be typed.
+        ElseIf CboSite.SelectedIndex >= sites.Count Then
             CboSite.DropDownStyle = ComboBoxStyle.DropDown
             sitechoisi = New SitePh("", "")
         Else

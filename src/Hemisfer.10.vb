@@ -66,6 +66,8 @@ Partial Public Class Hemisfer
                 AfficheImage(typeimg)
                 AfficheNombres()
             End If
+            ' A file that could not be read as a picture gives no results.
+            If dib Is Nothing Then Continue For
             ' When the flag is set, the previous site's summary is written first, while
             ' nparsite still counts that site's images.
             If nouveau Then
@@ -123,6 +125,8 @@ Partial Public Class Hemisfer
                 ' A tree needs 6*na-3 sectors for its outermost ring. Otherwise nz sectors are
                 ' used.
                 If sfarbre Then
+                    ' Without a crown of its own, the default crown is analysed, as the options dialog shows it.
+                    If arb Is Nothing Then arb = New Arbre
                     bootarbre = arb.pdv.Clone()
                     bootarbre.z += -arb.hbase - arb.hinf
                     bootarbre.RotationZ(-Trigo.Radians(arb.orient))

@@ -281,7 +281,7 @@ Partial Public Class Hemisfer
         BtnZoomPlus.Enabled = nbimages > 0 : MnuZoomPlus.Enabled = nbimages > 0
         MnuFreq.Enabled = nbimages > 0
         BtnSauveParam.Enabled = nbimages > 0 : MnuSauveParam.Enabled = nbimages > 0
-        MnuSauver.Enabled = nbimages > 0 : BtnAnalyse.Enabled = nbimages > 0 : MnuAnalyse.Enabled = nbimages > 0
+        MnuSauver.Enabled = nbimages > 0 And dib IsNot Nothing : BtnAnalyse.Enabled = nbimages > 0 : MnuAnalyse.Enabled = nbimages > 0
         MnuFichIsf.Enabled = True : MnuFichLum.Enabled = True
         If sfarbre Then
             BtnIsf.Image = MnuArbre.Image : BtnIsf.ToolTipText = ch(403)

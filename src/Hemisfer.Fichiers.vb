@@ -78,6 +78,8 @@ Partial Public Class Hemisfer
             sfarbre = False
         Else
             sfarbre = arb.Valide
+            ' A valid crown puts the program in crown mode, which excludes the leaf area index.
+            If sfarbre Then calcisf = False
         End If
 
         ' Without a valid crown, the sector count goes back to nz.

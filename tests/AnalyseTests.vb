@@ -63,11 +63,37 @@ Public Class AnalyseTests
         Dim d As String = Dossier(2)
         Deposer(f, d & "photo0.png", d & "photo1.png")
         f.station = New Global.Hemisfer.SitePh("Lausanne", "", 46.5, 6.6) : f.ChoixFuseau()
-        f.arb = New Global.Hemisfer.Arbre : f.sfarbre = True : f.calcisf = False
+        'Le bouton passe de l'indice foliaire à la couronne, avant qu'aucune couronne ne soit définie
+        f.BtnIsf.PerformClick()
+        Assert.True(f.sfarbre) : Assert.False(f.calcisf)
         f.BtnAnalyse.PerformClick()
         Assert.NotEmpty(Lignes(d & "LA.dat", "photo0.png"))
         Assert.NotEmpty(Lignes(d & "LA.dat", "photo1.png"))
         Assert.True(IO.File.Exists(d & "Rad.dat"))
+    End Sub
+
+    <Fact>
+    Public Sub UneCouronneDuFichierDeParametresRemplaceLIndiceFoliaire()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(1)
+        IO.File.WriteAllLines(d & "photo0.ini", {"[Image]", "Filename=photo0.png", "[Tree]", "CrownLength=1", "CrownWidth=1", "LowerCrownHeight=1", "UpperCrownHeight=1"})
+        Deposer(f, d & "photo0.ini")
+        Assert.True(f.sfarbre) : Assert.False(f.calcisf)
+        f.BtnAnalyse.PerformClick()
+        Assert.NotEmpty(Lignes(d & "LA.dat", "photo0.png"))
+        Assert.False(IO.File.Exists(d & "LAI.dat"))
+    End Sub
+
+    <Fact>
+    Public Sub UnFichierQuiNEstPasUneImageNeDonneAucunResultat()
+        Dim f = Fenetre()
+        Dim d As String = Dossier(2)
+        'Dans l'ordre alphabétique, entre les deux photos
+        IO.File.WriteAllText(d & "photo0x.jpg", "texte")
+        Deposer(f, d & "photo0.png", d & "photo0x.jpg", d & "photo1.png")
+        Assert.Single(Messages(Sub() f.BtnAnalyse.PerformClick()))
+        Assert.Empty(Lignes(d & "LAI.dat", "photo0x.jpg"))
+        Assert.NotEmpty(Lignes(d & "LAI.dat", "photo0.png")) : Assert.NotEmpty(Lignes(d & "LAI.dat", "photo1.png"))
     End Sub
 
     <Fact>

@@ -51,7 +51,7 @@ Public Class FenetreTests
         IO.File.WriteAllText(d & "notapicture.jpg", "texte")
         Dim textes = Messages(Sub() Deposer(f, d & "notapicture.jpg", d & "photo0.png"))
         Assert.EndsWith("notapicture.jpg" & vbCrLf & f.MajIn(f.ch(501)), Assert.Single(textes))
-        Assert.Null(f.Cadre.Image)
+        Assert.Null(f.Cadre.Image) : Assert.False(f.MnuSauver.Enabled)
         f.BtnSuivant.PerformClick()
         Assert.Equal("2 / 2", f.TxtNumero.Text) : Assert.NotNull(f.Cadre.Image)
     End Sub

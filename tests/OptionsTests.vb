@@ -132,12 +132,19 @@ Public Class OptionsTests
     <Fact>
     Public Sub UneNouvelleOuvertureReprendLesValeursDuProgramme()
         Dim f = Fenetre()
+        f.fichsites = Fichier("SiteName,Description,Latitude,Longitude,Altitude,Declination,TimeZone", """Bois Test"",""hêtraie"",46.51,7.25,600,0,""""")
+        f.fichobj = Fichier("LensName,Description,MaxAngle,Coefficients", """Long"",""x"",80.0,0,0.6,0.05")
         Dim d = Options(4)
+        d.CboSite.SelectedIndex = 0 : d.CboObjectif.SelectedIndex = 1 : d.BtnAnnuler.PerformClick()
         'ShowDialog montre la même boîte à chaque fois : son Load repasse sur des listes déjà remplies
         d.Hide() : f.pasmin = 30 : f.numopt = 1
         Appel(d, "OnLoad", EventArgs.Empty)
         Assert.Equal(8, d.DomPas.SelectedIndex)
         Assert.Equal(0, Ctl(Of TabControl)(d, "TabOptions").SelectedIndex)
+        'Le site et l'objectif choisis puis annulés ne reviennent ni à l'écran ni avec OK
+        Assert.Equal("", d.TxtDescSite.Text)
+        d.BtnOK.PerformClick()
+        Assert.Equal("", f.station.nom) : Assert.Equal("linear", f.obj.nom)
         d.Close()
     End Sub
 
