@@ -4,8 +4,29 @@ Imports System.Reflection
 Module Outils
     Private Const Drapeaux As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
+    ''' <summary>
+    ''' Tient le fil du finaliseur de Mono dès la première fenêtre et jusqu'à la fin des tests : sinon il
+    ''' libère dans libgdiplus les polices des fenêtres des tests finis pendant qu'un test dessine, et le
+    ''' processus finit parfois sur un « double free ».
+    ''' </summary>
+    Private Class Verrou
+        Shared tenu, fin As Boolean
+        Protected Overrides Sub Finalize()
+            tenu = True
+            Do Until fin : Threading.Thread.Sleep(50) : Loop
+        End Sub
+        Shared Sub Tenir()
+            If Not tenu Then AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() fin = True
+            Do Until tenu
+                Dim v As New Verrou : v = Nothing
+                GC.Collect() : Threading.Thread.Sleep(10)
+            Loop
+        End Sub
+    End Class
+
     ''' <summary>Fenêtre principale neuve, démarrée sans réglages enregistrés</summary>
     Function Fenetre() As Global.Hemisfer.Hemisfer
+        Verrou.Tenir()
         Global.Hemisfer.My.MyProject.Forms.Hemisfer = Nothing
         Global.Hemisfer.My.MyProject.Forms.DlgOptions = Nothing
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Zalrirex\Hemisfer", False)
