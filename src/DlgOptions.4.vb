@@ -434,8 +434,8 @@ Partial Class DlgOptions
         Next
         ' As with lenses, this last entry has no counterpart in sites.
         CboSite.Items.Add(Hemisfer.ch(133) & "...")
-        ' The refilled list raises no event: the choice and its fields start again from what is selected.
-        ChoixSite()
+        ' A refilled list with nothing selected raises no event: the choice and its fields start blank.
+        If CboSite.SelectedIndex < 0 Then ChoixSite()
         ' Deletion is possible only while a site name is shown.
         BtnEffaceSite.Enabled = (CboSite.Text <> "")
         BtnSauveSite.Enabled = False

@@ -91,8 +91,8 @@ Partial Public Class DlgOptions
         ' No selection (a list being refilled, or the selected entry removed) means no site.
         If CboSite.SelectedIndex < 0 Then
             sitechoisi = New SitePh("", "")
-            ' The trailing entry starts a new, blank site and lets a name be typed.
         ElseIf CboSite.SelectedIndex >= sites.Count Then
+            ' The trailing entry starts a new, blank site and lets a name be typed.
             CboSite.DropDownStyle = ComboBoxStyle.DropDown
             sitechoisi = New SitePh("", "")
         Else
