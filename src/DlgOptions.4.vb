@@ -24,7 +24,7 @@ Partial Class DlgOptions
         OptIgnFixe.Checked = Hemisfer.ignorefixe
         NumToler.Value = Hemisfer.tignore
         BtnIgnore.BackColor = Hemisfer.cignore
-        NumSeuilMan.Value = IIf(SelSeuilPar.Checked, Hemisfer.seuilpar, Hemisfer.seuildef)
+        NumSeuilMan.Value = IIf(Hemisfer.modeseuil = 1, Hemisfer.seuilpar, Hemisfer.seuildef)
         NumSeuilMin.Value = Hemisfer.seuilmin
         NumSeuilMax.Value = Hemisfer.seuilmax
         Select Case Hemisfer.modeseuil
@@ -305,6 +305,8 @@ Partial Class DlgOptions
                         End While
                         parser.Close()
                     Catch
+                        ' A row that throws leaves the file open: it is released before the next candidate.
+                        If Not IsNothing(parser) Then parser.Close()
                     End Try
                     ' And binds tighter than Or, so a candidate is taken when the current lens was
                     ' found in it, when the file was chosen by the user, or, in the second pass
@@ -409,6 +411,8 @@ Partial Class DlgOptions
                         End While
                         parser.Close()
                     Catch
+                        ' A row that throws leaves the file open: it is released before the next candidate.
+                        If Not IsNothing(parser) Then parser.Close()
                     End Try
                     If trouve Or defini Or reconnu And essai = 1 Then
                         Hemisfer.fichsites = f

@@ -356,6 +356,7 @@ Partial Public Class DlgOptions
         e.Graphics.DrawLine(pgris, 6 + 2 * BarAngle.Value, 6, 6 + 2 * BarAngle.Value, 116)
         ' The 180-pixel-wide frame covers 90 degrees at 2 pixels per degree.
         e.Graphics.DrawRectangle(pevert, New Rectangle(6, 6, 180, 110))
+        crayon.Dispose() : pevert.Dispose() : pgris.Dispose()
     End Sub
 
     Private Sub SauveObj() Handles BtnSauveObj.Click

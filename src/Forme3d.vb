@@ -75,7 +75,13 @@ Public Class Forme3d
         Dim a, b, c, r As Single                   'paramètres du polynôme : a.x^2 + b.x + c = 0
         Dim i As New List(Of Vecteur3d)            'liste des points d'intersection 
 
-        ' Solving in x divides by d.x.
+        ' Solving in x divides by d.x, so a line with no x component is solved in y, x and y swapped.
+        If d.x = 0 And d.y <> 0 Then
+            For Each k As Vecteur3d In InterDroiteCercle(New Vecteur3d(p.y, p.x, 0), New Vecteur3d(d.y, d.x, 0))
+                i.Add(New Vecteur3d(k.y, k.x, 0))
+            Next
+            Return i
+        End If
         a = (d.y / d.x) ^ 2 + 1
         b = 2 * (d.y * p.y / d.x - d.y ^ 2 * p.x / d.x ^ 2)
         c = (p.y - d.y * p.x / d.x) ^ 2 - 1
@@ -307,7 +313,7 @@ Public Class Forme3d
         v = p / e
         ' BordsEllipse returns zero or two points, and each point becomes a vertical edge of 11
         ' points from z = 0 to e.z.
-        If Math.Pow(p.x, 2) + Math.Pow(p.y, 2) > 1 Then       'si la position de l'observateur est extérieure au cylindre
+        If Math.Pow(v.x, 2) + Math.Pow(v.y, 2) > 1 Then       'si la position de l'observateur est extérieure au cylindre
             x = BordsEllipse(v, e)
             For i = 0 To 1                          'pour chacun des deux points de contour de la base
                 If i < x.Count Then                 'arête verticale en 11 points
@@ -326,7 +332,7 @@ Public Class Forme3d
         Dim x, t As List(Of Vecteur3d)             'x - recueil des points, t - points de contour de la base
         Dim y, z As Vecteur3d                      'y - position réduite
         x = New List(Of Vecteur3d)                 'instanciations
-        If Math.Pow(p.x, 2) + Math.Pow(p.y, 2) > 1 Then       'si la position de l'observateur est extérieure au cylindre
+        If Math.Pow(p.x / e.x, 2) + Math.Pow(p.y / e.y, 2) > 1 Then       'si la position de l'observateur est extérieure au cylindre
             y = p / e
             ' Projects the viewer through the apex (0,0,1) onto the base plane. The cone outline
             ' is then the tangents from that point to the base circle. For y = (3,0,0.5) this

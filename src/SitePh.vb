@@ -31,9 +31,10 @@ Public Class SitePh
 
     '''<summary>Clone</summary>
     Public Function Clone() As SitePh
-        ' The four-argument constructor sets lonlatdef to True, so CoordDef on a clone always
-        ' returns True.
+        ' The four-argument constructor sets lonlatdef to True; the original's flag is copied
+        ' back, so CoordDef gives the same answer on the clone.
         Dim resultat As New SitePh(nom, desc, latit, longit)
+        resultat.lonlatdef = lonlatdef
         resultat.alt = alt
         resultat.decl = decl
         resultat.fuseau = fuseau

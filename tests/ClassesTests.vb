@@ -23,6 +23,12 @@ Public Class ClassesTests
                 Assert.Equal(0, surface, 3)
             Next
         Next
+        'Une droite sans composante nord coupe aussi le flanc du cylindre
+        Dim flanc As List(Of Vecteur3d) = New Forme3d(0, 0, 1, 1, 1).InterDroite(New Vecteur3d(0.5F, -3, 0.5F), New Vecteur3d(0, 1, 0))
+        Assert.Equal(2, flanc.Count)
+        For Each q As Vecteur3d In flanc
+            Assert.Equal(0.5, q.x, 3) : Assert.Equal(0.866, Math.Abs(q.y), 3) : Assert.Equal(0.5, q.z, 3)
+        Next
     End Sub
 
     <Fact>
@@ -60,6 +66,7 @@ Public Class ClassesTests
         Dim s As New SitePh({"Bois", "", "46.5", "6.6", "500", "1", connu})
         Assert.Equal(connu, s.fuseau)
         Assert.True(s.CoordDef())
+        Assert.True(s.Clone().CoordDef()) : Assert.False(New SitePh({"Neuf", ""}).Clone().CoordDef())
         Dim inconnu As New SitePh({"Bois", "", "46.5", "6.6", "500", "1", "Nowhere/Nothing"})
         Assert.Equal(TimeZoneInfo.Local.Id, inconnu.fuseau)
     End Sub

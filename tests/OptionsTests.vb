@@ -91,7 +91,10 @@ Public Class OptionsTests
     <Fact>
     Public Sub SeuilLaiEtLumiere()
         Dim f = Fenetre()
+        'Le seuil du fichier de paramètres s'affiche quand il est le mode en vigueur
+        f.modeseuil = 1 : f.seuilpar = 77
         Dim d = Options(4)
+        Assert.Equal(77D, d.NumSeuilMan.Value)
         d.CurSeuilMan.Value = 100
         Assert.Equal(100D, d.NumSeuilMan.Value)
         d.SelSeuilAuto.Checked = True
