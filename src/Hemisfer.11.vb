@@ -365,7 +365,7 @@ Partial Public Class Hemisfer
             C1 = (ui * sommeijpo - sjpi * sjpm) / (ui * sommes2 - sjpi ^ 2)
             ' Twice the regression line evaluated at angle 1 radian, the angle where the
             ' projection is nearly independent of leaf angle.
-            visf(3) = 2 * sjpm / ui + (1 - sjpi / ui) * C1
+            visf(3) = 2 * (sjpm / ui + (1 - sjpi / ui) * C1)
 
             ' Empirical polynomial giving a mean leaf angle in degrees from the slope C1; it is
             ' clamped to 0–90 below.
@@ -992,8 +992,8 @@ Partial Public Class Hemisfer
     Private Function FSignif(ByVal nombre As Double, ByVal signif As Byte, ByVal max As Byte) As String
         Dim dl As Integer
         ' dl is floor(log10): 45.6 gives 1, so with signif=3 the format is "0.0" and the result is
-        ' 45.6.
-        dl = Int(Math.Log(nombre) / Math.Log(10))
+        ' 45.6. Log has no value for zero or less (nor for NaN), which keep dl = 0.
+        If nombre > 0 Then dl = Int(Math.Log(nombre) / Math.Log(10))
         If dl >= signif Then
             FSignif = Format(nombre, "0")
         Else

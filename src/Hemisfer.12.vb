@@ -243,21 +243,21 @@ Partial Public Class Hemisfer
             bloc_anneau = bloc_anneau & SepAv(ch(63), s, -7)  'nbre de pixel NOIRs
         End If
 
-        bloc_anneau = bloc_anneau & SepAv(ch(173), s, -7) 'trans moy
+        bloc_anneau = bloc_anneau & SepAv(ch(173), s, -7) 'trans brute
         ' Same condition as the slope test in BlocGlobal and in the ring rows below.
         If (methcorr And 1 Or CInt(pente > 0)) Then
-            bloc_anneau = bloc_anneau & SepAv(ch(177), s, -7) 'trans brute
+            bloc_anneau = bloc_anneau & SepAv(ch(177), s, -7) 'trans corrigée
         End If
         bloc_anneau = bloc_anneau & SepAv(ch(174), s, -7) 'K moy
         If (methcorr And 8) Then
             bloc_anneau = bloc_anneau & SepAv(ch(178), s, -7) 'trouees
-            bloc_anneau = bloc_anneau & SepAv(ch(180), s, -7) 'w
+            bloc_anneau = bloc_anneau & SepAv(ch(180), s, -7) 'omega
         End If
         ' (methcorr And 8) And CInt(numero > 0) gives 8 only for a single image, because
         ' CInt(True) is -1 with every bit set. For the site average (numero = 0) it gives 0, and
-        ' the omega header is left out.
+        ' the w header is left out, as the rows leave w out too.
         If (methcorr And 8 And CInt(numero > 0)) Then
-            bloc_anneau = bloc_anneau & SepAv(ch(179), s, -7) 'omega
+            bloc_anneau = bloc_anneau & SepAv(ch(179), s, -7) 'w
         End If
         bloc_anneau = bloc_anneau & vbCrLf
         ' Rings run from 1 to na. Index 0 of these arrays holds the whole-image value, which
@@ -282,7 +282,7 @@ Partial Public Class Hemisfer
             End If
             ' Without slope correction trans and ks are not computed: the raw values stand for them.
             If (methcorr And 1 Or CInt(pente > 0)) Then
-                ligne = ligne & SepAv(Format(trans(i), ".00000"), s, -7) 'trans moy
+                ligne = ligne & SepAv(Format(trans(i), ".00000"), s, -7) 'trans corrigée
                 ligne = ligne & SepAv(Format(ks(i), "#0.000"), s, -7) 'K moy
             Else
                 ligne = ligne & SepAv(Format(tbrut(i), ".00000"), s, -7) & SepAv(Format(kbrut(i), "#0.000"), s, -7)
@@ -381,8 +381,10 @@ Partial Public Class Hemisfer
                     If (ignore Or pxi(0, 0, 0) > 0) And numero > 0 Then
                         ligne = ligne & SepAv(Format(pxi(i, 0, k), "0"), s, -7) 'Nbre de pixel INDET
                     End If
-                    ligne = ligne & SepAv(Format(pxb(i, 0, k), "0"), s, -7) 'nbre de pixels bleus
-                    ligne = ligne & SepAv(Format(pxn(i, 0, k), "0"), s, -7) 'nbre de pixels noirs
+                    If numero > 0 Then
+                        ligne = ligne & SepAv(Format(pxb(i, 0, k), "0"), s, -7) 'nbre de pixels bleus
+                        ligne = ligne & SepAv(Format(pxn(i, 0, k), "0"), s, -7) 'nbre de pixels noirs
+                    End If
                     ligne = ligne & SepAv(Format(transaz(i, k), "0.000"), s, -7) 'trans moy
                     ligne = ligne & SepAv(Format(projcell(i, k), "0.000"), s, -7) 'srot
                     ligne = ligne & SepAv(Format(Math.Sqrt(d2cell(i, k)), "0.00"), s, -7) 'dstd
@@ -425,8 +427,10 @@ Partial Public Class Hemisfer
         If (ignore Or pxi(0, 0, 0) > 0) And numero > 0 Then
             ligne = ligne & SepAv(Format(pxi(0, 0, 0), "0"), s, -7) 'Nbre de pixel INDET
         End If
-        ligne = ligne & SepAv(Format(pxb(0, 0, 0), "0"), s, -7) 'nbre de pixels bleus
-        ligne = ligne & SepAv(Format(pxn(0, 0, 0), "0"), s, -7) 'nbre de pixels noirs
+        If numero > 0 Then
+            ligne = ligne & SepAv(Format(pxb(0, 0, 0), "0"), s, -7) 'nbre de pixels bleus
+            ligne = ligne & SepAv(Format(pxn(0, 0, 0), "0"), s, -7) 'nbre de pixels noirs
+        End If
         ' The / operator turns the integer counts into a Double fraction. When both totals are
         ' zero the result is NaN rather than an exception.
         ligne = ligne & SepAv(Format(pxb(0, 0, 0) / (pxb(0, 0, 0) + pxn(0, 0, 0)), "0.000"), s, -7) 'trans moy

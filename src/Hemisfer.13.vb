@@ -273,6 +273,8 @@ Partial Public Class Hemisfer
             Catch exptl As IO.PathTooLongException
                 MsgBox(exptl.Message, , Nothing) : ok = False
             Catch exio As IO.IOException
+                ' The file is released first, so that a retry can open it again.
+                Try : bm.Close() : Catch : End Try
                 rep = MsgBox(exio.Message, MsgBoxStyle.RetryCancel, Nothing)
                 ok = (rep = MsgBoxResult.Retry)
             Catch ex As Exception

@@ -108,8 +108,8 @@ Partial Public Class Hemisfer
                 ' Empêche l'interface de se bloquer
                 Application.DoEvents()
 
-                ' Arrête le calcul si commande
-                If arret = True Then Exit Sub
+                ' Arrête le calcul si commande : le tableau est à refaire et les commandes reviennent
+                If arret = True Then histocalc = 0 : Activer() : Exit Sub
 
                 For x = dxmin To dxmax
                     dx = x - centre.X
@@ -267,7 +267,7 @@ Partial Public Class Hemisfer
     End Sub
 
     Public Sub Couronnes(ByVal a As Arbre)
-        ReDim couronne(1, arb.toler)
+        ReDim couronne(1, a.toler)
         Dim coefftemp As Single, i As Integer
 
         ' La tolérance se traduit par un agrandissement progressif de la forme du modèle.

@@ -24,6 +24,15 @@ Public Class AnalyseTests
         Next
         Assert.True(lai(0) > lai(1) And lai(1) > lai(2) And lai(2) > 0)
         Assert.NotEmpty(Lignes(d & "LAI.dat", "synthesis"))
+        'Lang : deux fois la droite de régression des contacts sur les angles, prise à 1 radian
+        Dim k() As Single = Lire(f, "kbrut"), t() As Single = Lire(f, "thetas"), v() As Single = Lire(f, "validite")
+        Dim n, sx, sy, sxx, sxy As Double
+        For i As Integer = 1 To UBound(k)
+            If v(i) > Lire(f, "valmin") Then n += 1 : sx += t(i) : sy += k(i) : sxx += t(i) ^ 2 : sxy += t(i) * k(i)
+        Next
+        Dim b As Double = (n * sxy - sx * sy) / (n * sxx - sx ^ 2)
+        Assert.NotEqual(0, b, 2)
+        Assert.Equal(2 * (sy / n + (1 - sx / n) * b), CType(Lire(f, "isf"), Single())(3), 3)
     End Sub
 
     <Fact>
@@ -70,6 +79,19 @@ Public Class AnalyseTests
         Assert.NotEmpty(Lignes(d & "LA.dat", "photo0.png"))
         Assert.NotEmpty(Lignes(d & "LA.dat", "photo1.png"))
         Assert.True(IO.File.Exists(d & "Rad.dat"))
+        'Une photo sans feuillage s'écrit aussi, et le bloc des secteurs du site garde ses colonnes
+        Using b As New Bitmap(200, 200)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.White)
+            End Using
+            b.Save(d & "ciel.png", Imaging.ImageFormat.Png)
+        End Using
+        Deposer(f, d & "ciel.png")
+        Assert.Empty(Messages(Sub() f.BtnAnalyse.PerformClick()))
+        Assert.NotEmpty(Lignes(d & "LA.dat", "ciel.png"))
+        Dim secteurs() As String = CStr(Appel(f, "BlocSecteursA", 0, vbTab)).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim totaux As String = CStr(Appel(f, "BlocTotauxA", 0, vbTab))
+        Assert.Equal(secteurs(0).Split(ControlChars.Tab).Length, totaux.Split(ControlChars.Tab).Length)
     End Sub
 
     <Fact>
@@ -128,14 +150,21 @@ Public Class AnalyseTests
         Dim f = Fenetre()
         Dim d As String = Dossier(1)
         Deposer(f, d & "photo0.png")
-        f.modeseuil = 2
-        Dim avant() As Short = f.seuil
+        f.modeseuil = 2 : Appel(f, "Activer")
+        Dim avant() As Short = f.seuil, etape As String = f.ch(305)
         AddHandler f.TxtEtat.TextChanged, Sub()
-                                             If f.TxtEtat.Text = f.ch(305) And f.BtnArret.Enabled Then f.BtnArret.PerformClick()
+                                             If f.TxtEtat.Text = etape And f.BtnArret.Enabled Then f.BtnArret.PerformClick()
                                          End Sub
         f.MnuCalcSeuil.PerformClick()
         Assert.False(f.seuilcalc)
         Assert.Same(avant, f.seuil)
+        'Arrêtées en cours, les fréquences se calculent à la demande suivante
+        f.methseuil = 1 : etape = f.ch(312)
+        f.MnuCalcSeuil.PerformClick()
+        Assert.False(f.seuilcalc)
+        etape = ""
+        f.MnuCalcSeuil.PerformClick()
+        Assert.True(f.seuilcalc) : Assert.True(f.histocalc > 0)
     End Sub
 
 End Class
