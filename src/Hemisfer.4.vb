@@ -65,9 +65,9 @@ Partial Public Class Hemisfer
                 ' first.
                 If My.Computer.FileSystem.FileExists(fic) Then My.Computer.FileSystem.DeleteFile(fic)
                 My.Computer.Network.DownloadFile("http://www.zalrirex.example/hemisfer/version.php", fic)
-                Dim fichier As New StreamReader(fic)
-                versiond = EnSimple(fichier.ReadLine)
-                fichier.Close()
+                Using fichier As New StreamReader(fic)
+                    versiond = EnSimple(fichier.ReadLine)
+                End Using
                 ' Any failure while downloading or parsing is ignored and versiond keeps the local
                 ' version.
                 My.Computer.FileSystem.DeleteFile(fic)

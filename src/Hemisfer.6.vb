@@ -126,10 +126,9 @@ Partial Public Class Hemisfer
             DatDate.Value = datephoto
 
             If modeseuil = 0 Then
-                ' A zero manual threshold ends the routine here, so the geometry fields and the
-                ' zoom menu below keep their previous values.
-                If seuil(0) = 0 Then Exit Sub
-                NumSeuil.Value = seuil(0)
+                ' A zero manual threshold is below the box's minimum and is not shown; the
+                ' geometry fields and the zoom menu below are still updated.
+                If seuil(0) > 0 Then NumSeuil.Value = seuil(0)
             ElseIf modeseuil = 1 Then
                 TxtSeuil.Text = seuilpar
             Else
@@ -171,7 +170,8 @@ Partial Public Class Hemisfer
             ' The bar is repainted before drawing so that the repaint does not erase the text. Any
             ' later repaint still removes it.
             ProEtat.Refresh()
-            g.DrawString(txt, ProEtat.Font, New SolidBrush(Color.Black), x, y)
+            g.DrawString(txt, ProEtat.Font, Brushes.Black, x, y)
+            g.Dispose()
         End If
     End Sub
 

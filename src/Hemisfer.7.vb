@@ -402,6 +402,9 @@ Partial Public Class Hemisfer
             analheure = typeheure
             trajcalc = True
         End If
+        For Each p As Pen In {pjaune, porange, prouge, pcyan, pvert, pmagenta, pclair, pbrun, pbrun2, pbrun3}
+            p.Dispose()
+        Next
     End Sub
 
     ''' <summary>
@@ -494,14 +497,15 @@ Partial Public Class Hemisfer
                 Case "tif", "tiff"
                     x = ImageFormat.Tiff
                 Case Else
-                    Select Case DlgSauver.FilterIndex
+                    ' Without the GIF filter, the filters after BMP move up by one.
+                    Select Case DlgSauver.FilterIndex + IIf(modeaff >= 3 And DlgSauver.FilterIndex > 2, 1, 0)
+                        Case 1
+                            x = ImageFormat.Jpeg
                         Case 2
                             x = ImageFormat.Bmp
                         Case 3
                             x = ImageFormat.Gif
-                        Case 4
-                            x = ImageFormat.Jpeg
-                        Case 6
+                        Case 5
                             x = ImageFormat.Tiff
                         Case Else
                             x = ImageFormat.Png
@@ -518,7 +522,7 @@ Partial Public Class Hemisfer
                 taille.Height), bd As BitmapData
                 Dim i2 As New Bitmap(taille.Width, taille.Height, _
                 pixformat)
-                bd = i2.LockBits(rect, ImageLockMode.ReadOnly, _
+                bd = i2.LockBits(rect, ImageLockMode.WriteOnly, _
                 pixformat)
                 Marshal.Copy(octets, 0, bd.Scan0, octets.Length)
                 i2.UnlockBits(bd)

@@ -384,9 +384,9 @@ Partial Public Class Hemisfer
    Private Sub ChangePente() Handles NumPente.ValueChanged
 
       seuilcalc = False
-      ' Only histograms of rings lying fully within 90 − pente are kept. For example, pente = 15
-      ' and da = 10 keep rings up to 7.
-      histocalc = CShort(Min(histocalc, Floor((90 - pente) / da)))
+      ' Only histograms of rings lying fully within 90 − the new slope are kept. For example, a
+      ' slope of 15 and da = 10 keep rings up to 7.
+      histocalc = CShort(Min(histocalc, Floor((90 - NumPente.Value) / da)))
 
       If pente <> NumPente.Value Then
 

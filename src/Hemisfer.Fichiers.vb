@@ -40,7 +40,7 @@ Partial Public Class Hemisfer
             ' Fewer than 5 fields means no usable lens row. ch(0) = "0" means Lenses.csv could not
             ' be read in either folder. Either way the linear lens is used.
             If ch.Length < 5 Then
-                If ch(0) = 0 Then
+                If ch(0) = "0" Then
                     MsgBox(MajIn(Me.ch(503)))
                 Else
                     MsgBox(MajIn(Me.ch(502)))
@@ -62,7 +62,7 @@ Partial Public Class Hemisfer
             siteprec = station.nom
             ch = ChercheCsv(nomsite, "Sites.csv", fichsites)
             If ch.Length = 1 Then
-                If ch(0) = 0 Then
+                If ch(0) = "0" Then
                     MsgBox(MajIn(Me.ch(504)))
                 Else
                     MsgBox(nomsite + ": " + Me.ch(505))

@@ -155,6 +155,11 @@ Public Class FenetreTests
         Deposer(f, d & "photo0.ini")
         Assert.Equal(81, CType(Lire(f, "centre"), Point).X) : Assert.Equal(77.0F, Lire(f, "rc"))
         Assert.Equal("1 / 1", f.TxtNumero.Text) : Assert.False(f.paramodif)
+        'Un objectif du fichier des objectifs sans ses coefficients fait place à l'objectif linéaire
+        IO.File.WriteAllLines(d & "photo0.ini", {"[Image]", "Filename=photo0.png", "LensName=fish"})
+        IO.File.WriteAllLines(d & "Lenses.csv", {"LensName,Description,MaxAngle,Coefficients", """fish"","""",90"})
+        Assert.Equal(f.MajIn(f.ch(502)), Assert.Single(Messages(Sub() Deposer(f, d & "photo0.ini"))))
+        Assert.Equal("linear", f.obj.nom)
     End Sub
 
     <Fact>
@@ -235,6 +240,10 @@ Public Class FenetreTests
         f.histo = New Integer(4, 255, 10) {}
         Assert.NotNull(Rendu(h))
         h.Close()
+        'Une pente plus forte écarte les fréquences des anneaux qui la dépassent
+        Dim calcules As Short = f.histocalc
+        f.NumPente.Value = 40
+        Assert.Equal(CShort(Math.Min(calcules, Math.Floor(50 / f.da))), f.histocalc)
     End Sub
 
     <Fact>
