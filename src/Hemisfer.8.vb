@@ -698,19 +698,19 @@ Partial Public Class Hemisfer
                      If lx Mod 2 = 1 Then
                         co(0) = octets(opl * ly + ((lx - 1) / 2))
                         co(2) = octets(opl * (ly - 1) + ((lx - 1) / 2))
-                        go(0) = palgris.Entries((co(0) \ 16)).R
-                        go(1) = palgris.Entries((co(0) Mod 16)).R
-                        go(2) = palgris.Entries((co(2) \ 16)).R
-                        go(3) = palgris.Entries((co(2) Mod 16)).R
+                        go(0) = palgris.Entries((co(0) Mod 16)).R
+                        go(1) = palgris.Entries((co(0) \ 16)).R
+                        go(2) = palgris.Entries((co(2) Mod 16)).R
+                        go(3) = palgris.Entries((co(2) \ 16)).R
                      Else
                         co(0) = octets(opl * ly + (lx / 2))
                         co(1) = octets(opl * ly + (lx / 2 - 1))
                         co(2) = octets(opl * (ly - 1) + (lx / 2))
                         co(3) = octets(opl * (ly - 1) + (lx / 2 - 1))
-                        go(0) = palgris.Entries((co(0) Mod 16)).R
-                        go(1) = palgris.Entries((co(1) \ 16)).R
-                        go(2) = palgris.Entries((co(2) Mod 16)).R
-                        go(3) = palgris.Entries((co(3) \ 16)).R
+                        go(0) = palgris.Entries((co(0) \ 16)).R
+                        go(1) = palgris.Entries((co(1) Mod 16)).R
+                        go(2) = palgris.Entries((co(2) \ 16)).R
+                        go(3) = palgris.Entries((co(3) Mod 16)).R
                      End If
 
                   ' go(0) is the pixel, go(1) its left neighbour, go(2) the one above and go(3)

@@ -143,6 +143,9 @@ Partial Public Class Hemisfer
                                     oc = octets(opl * y + x / 2)
                                     StRGB = pal.Entries(oc \ 16)
                                 End If
+                            Case 1
+                                oc = octets(opl * y + x \ 8)
+                                StRGB = pal.Entries((oc >> (7 - x Mod 8)) And 1)
                         End Select
 
                         If ignore = True Then

@@ -210,6 +210,42 @@ Public Class FenetreTests
             Next
         Next
         Assert.Equal(blancs, f.histo(1, 255, 0))
+
+        'Le seuil N&H d'une image à 4 bits est celui de la même image à 8 bits
+        Dim l4(39)() As Byte, l8(39)() As Byte, gradients(1)() As Single
+        For y As Integer = 0 To 39
+            l4(y) = New Byte(19) {} : l8(y) = New Byte(39) {}
+            For x As Integer = 0 To 39
+                l8(y)(x) = CByte((x * x + 3 * y + x * y) Mod 16)
+                l4(y)(x \ 2) = CByte(l4(y)(x \ 2) Or l8(y)(x) << If(x Mod 2 = 0, 4, 0))
+            Next
+        Next
+        EcrireBmp(d & "n4.bmp", 4, 40, l4, pal)
+        EcrireBmp(d & "n8.bmp", 8, 40, l8, pal)
+        For i As Integer = 0 To 1
+            f = Fenetre()
+            Deposer(f, d & If(i = 0, "n4.bmp", "n8.bmp"))
+            Assert.Equal(CByte(4 + 4 * i), f.bpp)
+            f.modeseuil = 2 : Appel(f, "Activer")
+            f.BtnCalcSeuil.PerformClick()
+            gradients(i) = CType(f.gradnh.Clone(), Single())
+        Next
+        Assert.Equal(gradients(1), gradients(0))
+
+        'Les fréquences d'une image à 1 bit comptent ses pixels blancs
+        Dim l1(39)() As Byte
+        For y As Integer = 0 To 39 : l1(y) = New Byte() {&HF0, &HF0, &HF0, &HF0, &HF0} : Next
+        EcrireBmp(d & "n1.bmp", 1, 40, l1, {Color.Black, Color.White})
+        f = Fenetre()
+        Deposer(f, d & "n1.bmp")
+        f.Frequences()
+        rr = Lire(f, "rr") : rayon = Lire(f, "rc") * rr(UBound(rr) - 1) : blancs = 0
+        For y As Integer = 0 To 39
+            For x As Integer = 0 To 39
+                If x Mod 8 < 4 AndAlso Math.Sqrt((x - 20) ^ 2 + (y - 20) ^ 2) <= rayon Then blancs += 1
+            Next
+        Next
+        Assert.Equal(blancs, f.histo(1, 255, 0))
     End Sub
 
     <Fact>
