@@ -7,10 +7,6 @@ Partial Public Class DlgOptions
     'Requise par le Concepteur Windows Form
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' A control declared Private without WithEvents cannot appear in a Handles clause. Its events
-    ''' can only be wired with AddHandler, and the field is reachable only inside this class.
-    ''' </summary>
     Private SelLegal As System.Windows.Forms.RadioButton
     Private SelSolReel As System.Windows.Forms.RadioButton
     Private EtiTransMoy As System.Windows.Forms.Label
@@ -18,13 +14,6 @@ Partial Public Class DlgOptions
     Private EtiTransAmpli As System.Windows.Forms.Label
     Private OptCorBar As System.Windows.Forms.CheckBox
     Private OptTranSeul As System.Windows.Forms.CheckBox
-    ''' <summary>
-    ''' Friend WithEvents lets procedures in this class name the field in a Handles clause, and code
-    ''' elsewhere in the assembly can reach it. Removing WithEvents breaks every Handles clause
-    ''' naming it. Assigning a new control to the field moves those handlers to the new instance.
-    ''' NumericUpDown.Value is a Decimal and throws ArgumentOutOfRangeException outside Minimum and
-    ''' Maximum instead of clamping.
-    ''' </summary>
     Friend WithEvents NumAmpliB As System.Windows.Forms.NumericUpDown
     Friend WithEvents NumAmpliD As System.Windows.Forms.NumericUpDown
     Friend WithEvents NumJMaxB As System.Windows.Forms.NumericUpDown
@@ -65,12 +54,6 @@ Partial Public Class DlgOptions
     Friend WithEvents NumAngle As System.Windows.Forms.NumericUpDown
     Private EtiAlpha As System.Windows.Forms.Label
     Private EtiAngleFol As System.Windows.Forms.Label
-    ''' <summary>
-    ''' TrackBar.Value is an Integer bound by Minimum and Maximum and throws
-    ''' ArgumentOutOfRangeException outside them. When a TrackBar and a NumericUpDown mirror one
-    ''' value, moving it between the two needs a Decimal to Integer conversion, and both ranges must
-    ''' agree.
-    ''' </summary>
     Friend WithEvents BarAngle As System.Windows.Forms.TrackBar
     Private EtiPasAn As System.Windows.Forms.Label
     Private EtiCommLum As System.Windows.Forms.Label
@@ -93,10 +76,6 @@ Partial Public Class DlgOptions
     Friend WithEvents NumFin As System.Windows.Forms.NumericUpDown
     Private EtiJours As System.Windows.Forms.Label
     Private EtiTiret As System.Windows.Forms.Label
-    ''' <summary>
-    ''' A DomainUpDown value is the text of an entry in its Items collection, so any numeric use of
-    ''' the selection has to parse that text.
-    ''' </summary>
     Friend WithEvents DomPasAn As System.Windows.Forms.DomainUpDown
     Friend WithEvents DomPas As System.Windows.Forms.DomainUpDown
     Private EtiPas As System.Windows.Forms.Label
@@ -149,10 +128,6 @@ Partial Public Class DlgOptions
     Private EtiVert As System.Windows.Forms.Label
     Private EtiBleu As System.Windows.Forms.Label
     Friend WithEvents NumRouge As System.Windows.Forms.NumericUpDown
-    ''' <summary>
-    ''' The colour and threshold sliders follow the same TrackBar rules: an Integer Value inside
-    ''' Minimum and Maximum, or an exception on assignment.
-    ''' </summary>
     Friend WithEvents CurRouge As System.Windows.Forms.TrackBar
     Friend WithEvents NumVert As System.Windows.Forms.NumericUpDown
     Friend WithEvents CurVert As System.Windows.Forms.TrackBar
@@ -171,16 +146,8 @@ Partial Public Class DlgOptions
     Private EtiSeuilMin As System.Windows.Forms.Label
     Private EtiSeuilMax As System.Windows.Forms.Label
     Private EtiSeuilMan As System.Windows.Forms.Label
-    ''' <summary>
-    ''' A file dialog keeps FileName between ShowDialog calls. Its FileName is meaningful for the
-    ''' current call only when ShowDialog returns DialogResult.OK.
-    ''' </summary>
     Friend WithEvents DlgSauver As System.Windows.Forms.SaveFileDialog
     Friend WithEvents BtnNB As System.Windows.Forms.Button
-    ''' <summary>
-    ''' HelpProvider gives F1 help only to controls registered on it with a help string, keyword or
-    ''' navigator.
-    ''' </summary>
     Friend WithEvents HlpOptions As System.Windows.Forms.HelpProvider
     Friend WithEvents CboObjectif As System.Windows.Forms.ComboBox
     Private EtiObjectif As System.Windows.Forms.Label
@@ -196,9 +163,6 @@ Partial Public Class DlgOptions
     Friend WithEvents TxtA3 As System.Windows.Forms.TextBox
     Friend WithEvents TxtA2 As System.Windows.Forms.TextBox
     Friend WithEvents TxtA1 As System.Windows.Forms.TextBox
-    ''' <summary>
-    ''' Setting PictureBox.Image to another image does not dispose the image it replaces.
-    ''' </summary>
     Friend WithEvents ImgGeom As System.Windows.Forms.PictureBox
     Friend WithEvents OptLum As System.Windows.Forms.CheckBox
     Private GrpMod As System.Windows.Forms.GroupBox
@@ -209,10 +173,6 @@ Partial Public Class DlgOptions
     Friend WithEvents SelHiver As System.Windows.Forms.RadioButton
     Private EtiVertical As System.Windows.Forms.Label
     Friend WithEvents OptMiller As System.Windows.Forms.CheckBox
-    ''' <summary>
-    ''' LinkLabel opens nothing by itself. It raises LinkClicked, and the handler decides what
-    ''' follows.
-    ''' </summary>
     Friend WithEvents LieRefs As System.Windows.Forms.LinkLabel
     Friend WithEvents OptLAI2000 As System.Windows.Forms.CheckBox
     Friend WithEvents OptNormanVert As System.Windows.Forms.CheckBox
@@ -233,10 +193,6 @@ Partial Public Class DlgOptions
     Friend WithEvents OptGammaFixe As System.Windows.Forms.CheckBox
     Friend WithEvents EtiGamma As System.Windows.Forms.Label
     Friend WithEvents NumGamma As System.Windows.Forms.NumericUpDown
-    ''' <summary>
-    ''' ColorDialog.Color reflects the user's pick only when ShowDialog returns DialogResult.OK. On
-    ''' Cancel it keeps the colour it held before the call.
-    ''' </summary>
     Friend WithEvents DlgCouleur As System.Windows.Forms.ColorDialog
     Friend WithEvents GrpIgnore As System.Windows.Forms.GroupBox
     Friend WithEvents BtnIgnore As System.Windows.Forms.Button
@@ -263,10 +219,6 @@ Partial Public Class DlgOptions
     Friend WithEvents TabCouronne As System.Windows.Forms.TabPage
     Friend WithEvents GrpCouronne As System.Windows.Forms.GroupBox
     Friend WithEvents OptCouronne As System.Windows.Forms.CheckBox
-    ''' <summary>
-    ''' These fields are menu items despite their Btn prefix. Their Click events attach through
-    ''' Handles in the same way as the button fields.
-    ''' </summary>
     Friend WithEvents BtnRectangle As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BtnEllispe As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BtnArrondi As System.Windows.Forms.ToolStripMenuItem
@@ -323,40 +275,19 @@ Partial Public Class DlgOptions
     Friend WithEvents EtiExtLum As System.Windows.Forms.Label
     Friend WithEvents OptPosSol As System.Windows.Forms.CheckBox
 
-    ''' <summary>
-    ''' Single keeps 24 significant bits. For magnitudes between 128 and 256 the step between
-    ''' representable values is 2^-16, about 0.0000153, which is close to 0.055 of 1/3600.
-    ''' </summary>
     Private longit, latit As Single
     '-----------------------------------------------------------------------------------
     'Déclarations des variables pour les couleurs
     Private dibrgb As Bitmap        'image RVB des couleurs sélectionnées
-    ''' <summary>
-    ''' Each Bitmap holds a GDI+ image that stays allocated until Dispose or finalization.
-    ''' Overwriting one of these fields with a new bitmap does not free the previous one.
-    ''' </summary>
     Private dibgr As Bitmap         'image NB des couleurs sélectionnées
     Private dibnb As Bitmap         'image NB après seuillage par l'utilisateur
-    ''' <summary>
-    ''' Both flags start False when the form is constructed, and they stay False until code assigns
-    ''' them.
-    ''' </summary>
     Private modifcouleurs As Boolean 'l'utilisateur a changé une couleur
     Private modifseuil As Boolean   'l'utilisateur a changé une valeur de seuil
-    ''' <summary>
-    ''' Byte holds only 0 to 255, and a larger value throws OverflowException. Converting a Decimal
-    ''' with CByte rounds half to even, so 127.5 gives 128 and 128.5 also gives 128.
-    ''' </summary>
     Private seuilman As Byte        'valeur du seuillage manuel
     Private largeur As Integer
     Private hauteur As Integer
     Private oplrvb As Integer
     Private opl As Integer
-    ''' <summary>
-    ''' An array declared without bounds is Nothing until ReDim or assignment, so Length or indexing
-    ''' before then throws NullReferenceException. ReDim triplets(n) gives n + 1 elements, indexed 0
-    ''' to n.
-    ''' </summary>
     Private triplets() As Byte
     'zone froide pour détermination du seuillage
     Private carre As Rectangle   'zone froide

@@ -44,7 +44,7 @@ Public Class Objectif
         For i = 1 To 5
             resultat.coeff(i) = coeff(i)
         Next
-        clone = resultat
+        Clone = resultat
     End Function
 
     '''<summary>Créateur</summary>

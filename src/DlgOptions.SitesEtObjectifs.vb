@@ -331,13 +331,13 @@ Partial Public Class DlgOptions
 
     Private Sub DessinGraphe(ByVal origine As Object, ByVal e As PaintEventArgs) Handles ImgGeom.Paint
         Dim crayon As New Pen(Color.Red, 1)
-        Dim pevert As New Pen(Color.Blue, 1)
-        Dim pgris As New Pen(Color.Cyan, 1)
+        Dim pcadre As New Pen(Color.Blue, 1)
+        Dim pangle As New Pen(Color.Cyan, 1)
         Dim deg As Byte
         Dim sum As Single
         Dim p As Byte
         Dim origingraph As New Point(6, 116)
-        Dim deltx As Point
+        Dim suivant As Point
         ' A True Tag on the sender skips drawing.
         If origine.tag Then Return
         ' One segment per degree, 2 pixels apart: degree 45 is at x = 96.
@@ -348,15 +348,15 @@ Partial Public Class DlgOptions
                 sum += objchoisi.coeff(p) * Trigo.Radians(deg) ^ p
             Next
             ' r = 0 maps to y = 116 and r = 1 to y = 6, 110 pixels higher.
-            deltx = New Point(6 + 2 * deg, CInt(116 - 110 * sum))
-            e.Graphics.DrawLine(crayon, origingraph, deltx)
-            origingraph = deltx
+            suivant = New Point(6 + 2 * deg, CInt(116 - 110 * sum))
+            e.Graphics.DrawLine(crayon, origingraph, suivant)
+            origingraph = suivant
         Next deg
         ' Vertical marker at the lens angle.
-        e.Graphics.DrawLine(pgris, 6 + 2 * BarAngle.Value, 6, 6 + 2 * BarAngle.Value, 116)
+        e.Graphics.DrawLine(pangle, 6 + 2 * BarAngle.Value, 6, 6 + 2 * BarAngle.Value, 116)
         ' The 180-pixel-wide frame covers 90 degrees at 2 pixels per degree.
-        e.Graphics.DrawRectangle(pevert, New Rectangle(6, 6, 180, 110))
-        crayon.Dispose() : pevert.Dispose() : pgris.Dispose()
+        e.Graphics.DrawRectangle(pcadre, New Rectangle(6, 6, 180, 110))
+        crayon.Dispose() : pcadre.Dispose() : pangle.Dispose()
     End Sub
 
     Private Sub SauveObj() Handles BtnSauveObj.Click
@@ -533,10 +533,6 @@ Partial Public Class DlgOptions
         NumNord.Value = CDec(Math.Round(NumDPDV.Value * Math.Cos(Trigo.Radians(CSng(NumAzPDV.Value))), 2))
         NumEst.Value = CDec(Math.Round(NumDPDV.Value * Math.Sin(Trigo.Radians(CSng(NumAzPDV.Value))), 2))
         blocage = False
-    End Sub
-
-    Private Sub ChoixCouronne(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
     End Sub
 
     Private Sub DlgOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
