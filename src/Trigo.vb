@@ -84,21 +84,14 @@ Module Trigo
 
         Dim uneprod As Single = Math.Cos(zenith) * Math.Cos(pente) - Math.Sin(zenith) * Math.Cos(azimutrel) * Math.Sin(pente) 'changt 1.7E
         ' Rounding can push the cosine product slightly past ±1, so the clipping variant is used.
-        Dim a As Single = ACosCond(uneprod, False) 'chgmt 3.1.2
-        Return a
+        Return ACosCond(uneprod, False) 'chgmt 3.1.2
     End Function
 
-    ''' <summary>
-    ''' Math.Log is the natural log, so x must be positive.
-    ''' </summary>
     Function EProj(ByVal zenith As Single, ByVal x As Double) As Double
         'équation de la projection stéréographique ((2.7)n Perez 1989)
-        EProj = Math.Sqrt((Math.Log(x) ^ 2) + (Math.Tan(CDbl(zenith)) ^ 2)) / (Math.Log(x) + 1.774 * (Math.Log(x) + 1.182) ^ (-0.733)) '%
+        EProj = Math.Sqrt((Math.Log(x) ^ 2) + (Math.Tan(zenith) ^ 2)) / (Math.Log(x) + 1.774 * (Math.Log(x) + 1.182) ^ (-0.733)) '%
     End Function
 
-    ''' <summary>
-    ''' No return type is declared, so the result is an Object. Example: 180 gives π.
-    ''' </summary>
     Function Radians(ByVal degres As Single) 'changt 1.7E
         Radians = 0.01745329251994329576 * degres
     End Function

@@ -4,30 +4,6 @@ Imports System.Math
 Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
-#Region " Champs caractéristiques du projet "
-
-    '****                                                         ****
-    '**** Champs caractéristiques du projet - Autres déclarations ****
-    '****                                                         ****
-
-    ' Caractéristiques de l'appareil de prise de vue
-
-    ' Caractéristiques de la zone utile
-
-    ' Intensité relative
-
-    ' Couleur à ignorer
-
-    ' Seuil
-
-    ' Histogramme et camembert
-
-    ' Constantes servant aux calculs d'ouverture et de couverture
-
-    ' Modèle tridimensionnel de la couronne
-
-#End Region
-
 #Region " Méthodes standards liées à l'utilisation de l'interface "
 
     '****                                           ****
@@ -72,7 +48,7 @@ Partial Public Class Hemisfer
         ' -------------------------------
 
         Dim fact As Single = 0.1
-        Dim i As Short, k As Byte, px As Integer, Luminosites As Short, b As Byte, inc As Short, oc As Byte, x As Short, Classeur As Short
+        Dim i As Short, k As Byte, px As Integer, luminosite As Short, b As Byte, inc As Short, oc As Byte, x As Short, moyenne As Short
         arret = False
 
         Desactiver()
@@ -82,7 +58,7 @@ Partial Public Class Hemisfer
         Dim dist As Single
 
         ' Pixel radius of the outer edge of ring nab; pixels beyond it are never counted.
-        Dim R As Single = rc * rr(nab), StRGB As Color
+        Dim R As Single = rc * rr(nab), couleur As Color
         Dim xg As Single
 
         ' Délimite la plage de calcul
@@ -131,25 +107,25 @@ Partial Public Class Hemisfer
                             Case 24
                                 ' Rows are oplrvb bytes long and each pixel is stored as blue,
                                 ' green, red.
-                                px = oplrvb * y + CInt(3) * x
-                                StRGB = Color.FromArgb(triplets(px + CInt(2)), triplets(px + CInt(1)), triplets(px))
+                                px = oplrvb * y + 3 * x
+                                couleur = Color.FromArgb(triplets(px + 2), triplets(px + 1), triplets(px))
                             Case 8
-                                StRGB = pal.Entries(octets(opl * y + x))
+                                couleur = pal.Entries(octets(opl * y + x))
                             Case 4
                                 If x Mod 2 = 1 Then
                                     oc = octets(opl * y + (x - 1) / 2)
-                                    StRGB = pal.Entries(oc Mod 16)
+                                    couleur = pal.Entries(oc Mod 16)
                                 Else
                                     oc = octets(opl * y + x / 2)
-                                    StRGB = pal.Entries(oc \ 16)
+                                    couleur = pal.Entries(oc \ 16)
                                 End If
                             Case 1
                                 oc = octets(opl * y + x \ 8)
-                                StRGB = pal.Entries((oc >> (7 - x Mod 8)) And 1)
+                                couleur = pal.Entries((oc >> (7 - x Mod 8)) And 1)
                         End Select
 
                         If ignore = True Then
-                            b = DiffRGB(StRGB, cignore)
+                            b = DiffRGB(couleur, cignore)
                         End If
 
                         If ignore = False Or b > tignore Then
@@ -157,29 +133,29 @@ Partial Public Class Hemisfer
                             ' 0–255 when they sum to 100 (all channels at 200 give 200). The ±0.1
                             ' offset flips sign on each counted pixel, so exact .5 cases do not
                             ' all round the same way.
-                            Luminosites = (fact + prouge * StRGB.R + pvert * StRGB.G + pbleu * StRGB.B) / 100
-                            If Luminosites < 0 Then Luminosites = 0
-                            If Luminosites > 255 Then Luminosites = 255
+                            luminosite = (fact + prouge * couleur.R + pvert * couleur.G + pbleu * couleur.B) / 100
+                            If luminosite < 0 Then luminosite = 0
+                            If luminosite > 255 Then luminosite = 255
                             fact = -fact
 
                             ' Each third is rounded only on assignment, so the sum stays within
                             ' 0–255.
-                            Classeur = StRGB.R / 3 + StRGB.G / 3 + StRGB.B / 3
+                            moyenne = couleur.R / 3 + couleur.G / 3 + couleur.B / 3
 
                             ' Luminosité pondérée
-                            histo(0, Luminosites, inc) += 1
+                            histo(0, luminosite, inc) += 1
 
                             ' Teinte rouge
-                            histo(1, StRGB.R, inc) += 1
+                            histo(1, couleur.R, inc) += 1
 
                             ' Teinte verte
-                            histo(2, StRGB.G, inc) += 1
+                            histo(2, couleur.G, inc) += 1
 
                             ' Teinte bleue
-                            histo(3, StRGB.B, inc) += 1
+                            histo(3, couleur.B, inc) += 1
 
                             ' Classification par les trois composantes
-                            histo(4, Classeur, inc) += 1
+                            histo(4, moyenne, inc) += 1
                         End If
 
                     End If
@@ -331,8 +307,8 @@ Partial Public Class Hemisfer
                 Dim octet As Byte = octets(opl * y + x), px As Integer
                 ' Prend en compte la couleur à ignorer
                 If ignore = True Then
-                    px = oplrvb * y + CInt(3) * x
-                    c = Color.FromArgb(triplets(px + CInt(2)), triplets(px + CInt(1)), triplets(px))
+                    px = oplrvb * y + 3 * x
+                    c = Color.FromArgb(triplets(px + 2), triplets(px + 1), triplets(px))
                     tl = DiffRGB(c, cignore)
 
                     ' Zone ignorée
@@ -416,16 +392,16 @@ Partial Public Class Hemisfer
     End Function
 
     Private Function DiffRGB(ByVal couleur1 As Color, ByVal couleur2 As Color) As Byte
-        Dim rgb1 As Short = couleur1.R
-        Dim gvb1 As Short = couleur1.G
-        Dim bb1 As Short = couleur1.B
-        Dim rgb2 As Short = couleur2.R
-        Dim gvb2 As Short = couleur2.G
-        Dim bb2 As Short = couleur2.B
+        Dim r1 As Short = couleur1.R
+        Dim v1 As Short = couleur1.G
+        Dim b1 As Short = couleur1.B
+        Dim r2 As Short = couleur2.R
+        Dim v2 As Short = couleur2.G
+        Dim b2 As Short = couleur2.B
 
         ' Short operands let the subtraction go negative before Abs; the mean of the three gaps is
         ' 0–255, e.g. pure red against black gives 85.
-        Return (Abs(rgb1 - rgb2) + Abs(gvb1 - gvb2) + Abs(bb1 - bb2)) / 3
+        Return (Abs(r1 - r2) + Abs(v1 - v2) + Abs(b1 - b2)) / 3
     End Function
 
 #End Region

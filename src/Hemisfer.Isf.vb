@@ -417,8 +417,8 @@ Partial Public Class Hemisfer
         Dim sp As Integer	'sp = Nombre de points expérimentaux
         Dim noblig As Single	'noblig = Nombre d'obligation
         Dim dam As Single
-        Dim temp As Single	 'valeur temporaire en vue de l'ordonnée à l'origine de la retaines
-        Dim tempe As Single	'Valeur temporaire en vue de la pente de la retaine
+        Dim sommea As Single	 'valeur temporaire en vue de l'ordonnée à l'origine de la retaines
+        Dim sommeb As Single	'Valeur temporaire en vue de la pente de la retaine
         Dim i, j, k As Integer
         Dim biaismin As Single
         Dim paramrob(1) As Single
@@ -446,19 +446,19 @@ Partial Public Class Hemisfer
                         'noblig=nombre de points abérrants par rapport à la droite de regression calculé en nombre d'obligations.
                         biaismin = dam
                         noblig = 1
-                        temp = a
-                        tempe = b
+                        sommea = a
+                        sommeb = b
                     ElseIf (dam = biaismin) Then
                         noblig += 1 'calcul du nombre d'obligations
-                        temp += a 'calcul temp en cas d'equiressemblance des valeurs d'obligation
-                        tempe += b
+                        sommea += a 'calcul sommea en cas d'equiressemblance des valeurs d'obligation
+                        sommeb += b
                     End If
                 End If
             Next
         Next
         If (noblig > 0) Then 'si le nombre de point abérrant par rapport à la droite de regression calculé en nombre d'obligations
-            paramrob(0) = temp / noblig 'calcul de l'ordonnée à l'origine de la droite de retaine
-            paramrob(1) = tempe / noblig 'calcul de la pente de la droite de retaine
+            paramrob(0) = sommea / noblig 'calcul de l'ordonnée à l'origine de la droite de retaine
+            paramrob(1) = sommeb / noblig 'calcul de la pente de la droite de retaine
         End If
 
         RegRob = paramrob

@@ -287,7 +287,7 @@ Partial Public Class Hemisfer
     ''' <param name="fichier">Nom du fichier d'enregistrement des résultats</param>
     ''' <param name="deh">Tableau des données horaires à reporter</param>
     Private Sub EcritJoursHeures(ByVal deh() As Single, ByVal fichier As String, ByVal comment As String)
-        Dim c As System.IO.StreamWriter, i As Short, j As Short, s As Single = 0.0!
+        Dim c As System.IO.StreamWriter, i As Short, j As Short
         Try
             ' Appends one 365-row by 24-column block, tab separated, after the comment line.
             c = My.Computer.FileSystem.OpenTextFileWriter(fichier, True, jeu)
@@ -297,7 +297,6 @@ Partial Public Class Hemisfer
                 c.Write(i)
                 For j = 0 To 23
                     c.Write(vbTab & FormatNumber(deh(24 * (i - 1) + j), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault))
-                    s += deh(24 * (i - 1) + j)
                 Next
                 c.WriteLine()
             Next i
@@ -307,14 +306,14 @@ Partial Public Class Hemisfer
         End Try
     End Sub
     Private Sub EcritJoursHeures(ByVal deh() As Integer, ByVal fichier As String, ByVal comment As String)
-        Dim c As IO.StreamWriter, i As Short, j As Short, s As Single = 0.0!
+        Dim c As IO.StreamWriter, i As Short, j As Short
         Try
             c = My.Computer.FileSystem.OpenTextFileWriter(fichier, True, jeu)
             c.WriteLine(comment)
             For i = 1 To 365
                 c.Write(i)
                 For j = 0 To 23
-                    c.Write(vbTab & deh(24 * (i - 1) + j)) : s += deh(24 * (i - 1) + j)
+                    c.Write(vbTab & deh(24 * (i - 1) + j))
                 Next j
                 c.WriteLine()
             Next i
@@ -341,7 +340,7 @@ Partial Public Class Hemisfer
         Options(1)
     End Sub
 
-    ''' <summary>Définition du lieu d'observation</summary>
+    ''' <summary>Définition de l'objectif</summary>
     Private Sub OptionsObjectif() Handles MnuObjectif.Click, ImgObjectif.Click
         Options(2)
     End Sub

@@ -186,14 +186,14 @@ Partial Public Class Hemisfer
         Dim d As Date = DateAdd(DateInterval.Day, jour, New Date(annee - 1, 12, 31, 12, 0, 0))
         Dim tsr As Single = 0.0!
         ' tsr is in minutes: the zone's base UTC offset, plus 60 for daylight saving
-        ' when typeheure is 2.
-        If typeheure > 1 Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes
-        If fuseau.IsDaylightSavingTime(d) And typeheure = 2 And fuseau.SupportsDaylightSavingTime Then tsr += 60
+        ' in legal time.
+        If typeheure > TYPES_HEURE.SolReel Then tsr = 60 * fuseau.BaseUtcOffset.Hours + fuseau.BaseUtcOffset.Minutes
+        If fuseau.IsDaylightSavingTime(d) And typeheure = TYPES_HEURE.Legal And fuseau.SupportsDaylightSavingTime Then tsr += 60
         ' Longitude is worth 4 minutes per degree.
-        If typeheure > 1 Then tsr -= station.longit * 4
+        If typeheure > TYPES_HEURE.SolReel Then tsr -= station.longit * 4
         ' The equation of time is turned from radians to degrees, then to minutes at 4
         ' per degree.
-        If typeheure <> 1 Then tsr += Trigo.Degres(Heures.EqTemps(phisr)) * 4
+        If typeheure <> TYPES_HEURE.SolReel Then tsr += Trigo.Degres(Heures.EqTemps(phisr)) * 4
         Return tsr
     End Function
 
