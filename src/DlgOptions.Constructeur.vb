@@ -40,7 +40,6 @@ Partial Public Class DlgOptions
     'Form remplace la méthode Dispose pour nettoyer la liste des composants.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally makes the base Dispose run even if disposing the components throws.
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()

@@ -24,7 +24,7 @@ Partial Public Class Hemisfer
     Private Sub ChargeParam(ByVal num As Integer)
         'Num correspond à la position dans EnsembleImg devant l'image suivie
         'Charge les paramètres de l'image suivie
-        Dim ch As String()
+        Dim champs As String()
 
         Defauts()
         arb = Nothing
@@ -36,18 +36,18 @@ Partial Public Class Hemisfer
 
         If obj.nom <> "linear" Then
             'Objectif linéaire déjà chargé
-            ch = ChercheCsv(obj.nom, "Lenses.csv", fichobj)
-            ' Fewer than 5 fields means no usable lens row. ch(0) = "0" means Lenses.csv could not
+            champs = ChercheCsv(obj.nom, "Lenses.csv", fichobj)
+            ' Fewer than 5 fields means no usable lens row. champs(0) = "0" means Lenses.csv could not
             ' be read in either folder. Either way the linear lens is used.
-            If ch.Length < 5 Then
-                If ch(0) = "0" Then
-                    MsgBox(MajIn(Me.ch(503)))
+            If champs.Length < 5 Then
+                If champs(0) = "0" Then
+                    MsgBox(MajIn(ch(503)))
                 Else
-                    MsgBox(MajIn(Me.ch(502)))
+                    MsgBox(MajIn(ch(502)))
                 End If
-                obj = New Objectif("linear", Me.ch(108))
+                obj = New Objectif("linear", ch(108))
             Else
-                obj = New Objectif(ch)
+                obj = New Objectif(champs)
             End If
         End If
 
@@ -60,16 +60,16 @@ Partial Public Class Hemisfer
         If nomsite <> "" And nomsite <> station.nom Then
             nouveau = True
             siteprec = station.nom
-            ch = ChercheCsv(nomsite, "Sites.csv", fichsites)
-            If ch.Length = 1 Then
-                If ch(0) = "0" Then
-                    MsgBox(MajIn(Me.ch(504)))
+            champs = ChercheCsv(nomsite, "Sites.csv", fichsites)
+            If champs.Length = 1 Then
+                If champs(0) = "0" Then
+                    MsgBox(MajIn(ch(504)))
                 Else
-                    MsgBox(nomsite + ": " + Me.ch(505))
+                    MsgBox(nomsite + ": " + ch(505))
                 End If
-                station = New SitePh(nomsite, Me.ch(136))
+                station = New SitePh(nomsite, ch(136))
             Else
-                station = New SitePh(ch)
+                station = New SitePh(champs)
             End If
             ChoixFuseau()
         End If
@@ -104,13 +104,13 @@ Partial Public Class Hemisfer
                                  ByRef fichgarde As String) As String()
         Dim separ As String
         Dim scsv As TextFieldParser = Nothing
-        Dim codesif() As String	  'Noms des dossiers hvs, puis appdata
+        Dim dossiers() As String	  'Noms des dossiers hvs, puis appdata
         Dim ligne() As String
         Dim i As Int16
         Dim res() As String
 
         'Pour s'adapter au Vista sur C:
-        codesif = New String() {dossierpar, appdata}
+        dossiers = New String() {dossierpar, appdata}
         ' res and ligne start as the same one-element array, so setting ligne(0) below also
         ' changes res. The result is {"0"} when neither folder's table could be opened, {"1"} when
         ' a table was read but no row matched, and otherwise the matching row.
@@ -119,9 +119,9 @@ Partial Public Class Hemisfer
 
         For i = 0 To 1
             Try
-                scsv = My.Computer.FileSystem.OpenTextFieldParser(codesif(i) + fichier)
+                scsv = My.Computer.FileSystem.OpenTextFieldParser(dossiers(i) + fichier)
                 scsv.TextFieldType = FileIO.FieldType.Delimited
-                separ = TestSepar(codesif(i) + fichier)
+                separ = TestSepar(dossiers(i) + fichier)
                 scsv.SetDelimiters(New String() {separ})
                 ' Marks the shared array as "table read". ReadFields then gives ligne a new array,
                 ' so res keeps "1" until a row matches.
@@ -141,7 +141,7 @@ Partial Public Class Hemisfer
                 If Not scsv Is Nothing Then scsv.Close()
             End Try
             If res.Length > 1 Then
-                fichgarde = codesif(i) + fichier
+                fichgarde = dossiers(i) + fichier
                 Exit For
             End If
         Next

@@ -86,10 +86,6 @@ Partial Public Class Hemisfer
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents MnuArbre As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnuGardeZoom As System.Windows.Forms.ToolStripMenuItem
-    ''' <summary>
-    ''' Friend fields are visible to every type in the assembly, so changing the type or meaning of
-    ''' one here can break code outside this form.
-    ''' </summary>
     Friend ordrexp As Boolean
     Friend dossierapp As String
     Friend appdata As String
@@ -99,9 +95,6 @@ Partial Public Class Hemisfer
     Friend fichobj As String
     Friend fichsites As String
     Friend ch As String()
-    ''' <summary>
-    ''' Byte here as well, so a value beyond 0 to 255 fails at assignment instead of wrapping.
-    ''' </summary>
     Friend numopt As Byte
     Friend regnum As Integer
     Friend regname As String
@@ -124,10 +117,6 @@ Partial Public Class Hemisfer
     Private fichier As String
     Private place As Size
     Private taille As Size
-    ''' <summary>
-    ''' In a VB declaration list, a name without its own As clause takes the type of the next As
-    ''' clause, so opl is an Integer like oplrvb. The same rule types every multi-name line below.
-    ''' </summary>
     Private opl, oplrvb As Integer
     Private rectimg, rectaff As Rectangle
     Private nbc As Short
@@ -148,18 +137,11 @@ Partial Public Class Hemisfer
     'Arbre
     Friend arb As Arbre
     Private sol As List(Of Point)
-    ''' <summary>
-    ''' Each of these is an array of lists. Both the array and every List in it start as Nothing and
-    ''' must be created before any point is added.
-    ''' </summary>
     Private trajets(), analemmes() As List(Of Point)
     Friend trajcalc As Boolean
     Private analheure As Short
     Private averticoord As Boolean
     Private centre As Point
-    ''' <summary>
-    ''' rc is a scalar Single and rr is an array of Single, so only rr needs allocating before use.
-    ''' </summary>
     Private rc, rr() As Single
     Friend da As Single
     Private na As Short
@@ -179,10 +161,6 @@ Partial Public Class Hemisfer
     Friend gammafixe As Boolean
     Friend gam As Single
     Private gammadef As Single
-    ''' <summary>
-    ''' An array declared without bounds is Nothing until ReDim or assignment, so reading it before
-    ''' then raises NullReferenceException. This holds for every unbounded array in this class.
-    ''' </summary>
     Private lumin() As Short
     Friend lumincalc As Boolean
     Friend ignore As Boolean
@@ -190,10 +168,6 @@ Partial Public Class Hemisfer
     Friend tignore As Byte
     Friend cignore As Color
     Friend seuil() As Short
-    ''' <summary>
-    ''' Byte fields hold only 0 to 255. With Option Strict Off, a wider value converts implicitly at
-    ''' run time and raises OverflowException when it is out of range.
-    ''' </summary>
     Friend seuildef As Byte, seuilmin As Byte, seuilmax As Byte, seuilpar As Byte
     Private smin, smax As Integer
     Friend seuilcalc As Boolean
@@ -227,10 +201,6 @@ Partial Public Class Hemisfer
     Friend jourdebut, jourfin As Short, tatmbn, tatmdn As Short, jmaxb, jmaxd, tamplib, tamplid As Short
     Friend corbar As Boolean
     Friend socb As Single
-    ''' <summary>
-    ''' pab, pan and pai are two-dimensional Integer arrays and pas is one-dimensional, while ild
-    ''' and ili are plain Single scalars even though they sit among arrays.
-    ''' </summary>
     Private pab(,), pan(,), pai(,), pas() As Integer, ild, ili As Single
     Private ptb(,), ptn(,), pts(,) As Integer
     'ISF
@@ -249,10 +219,6 @@ Partial Public Class Hemisfer
     Private isfaz(), isfz(,), alphaaz(), alphaz(,) As Single
     Private fm(), fms(), fmwt(), fmlx(), fmcc(), fmsc() As Single, fr(), frwt(), frlx(), frcc(), frsc() As Single
     Private skbrut(), sommek(), skcc(), sksc(), sklx() As Single, stbrut(), strans(), stranscc() As Single, stranssc() As Single
-    ''' <summary>
-    ''' svalidwt has no parentheses, so it is one Single value, not an array like the names around
-    ''' it.
-    ''' </summary>
     Private stranslx(), svalid(), svalidlx() As Single, svalidwt, strous(), zeros(), sisfwt(), salphawt() As Single
     Private sangb, sangn, sangi, sangs, sangt As Single
     Private nparsite As Integer, siteprec As String, nouveau As Boolean
@@ -264,30 +230,15 @@ Partial Public Class Hemisfer
     'Doc
     Private procwww, procfaq, prochlp As Process
 
-    ''' <summary>
-    ''' Windows Forms needs a single-threaded apartment on the UI thread. Without it, the file
-    ''' dialogs, clipboard and drag and drop can fail.
-    ''' </summary>
     <STAThread()> _
     Public Shared Sub Main()
-        ' My.Forms returns the project's default instance, so other code that reaches
-        ' My.Forms.Hemisfer gets this same window. Run returns, and the program ends, when this
-        ' form closes.
         Application.Run(My.Forms.Hemisfer)
     End Sub
 
-    ''' <summary>
-    ''' Keeps the debugger from stepping into this designer code.
-    ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Finally makes the base form release its resources even if disposing a component throws.
         Try
-            ' disposing is False when called from the finalizer. Managed components must not be
-            ' touched then, since they may already be finalized.
             If disposing Then
-                ' components stays Nothing when the designer created no component that needs
-                ' disposal.
                 If Not (components Is Nothing) Then
                     components.Dispose()
                 End If

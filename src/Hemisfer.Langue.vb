@@ -111,24 +111,24 @@ Partial Public Class Hemisfer
         '         0 si le fichier chargé ne contenait pas une seule ligne correcte
 
         Dim reussite As Integer = 0
-        Dim ligne() As String
-        Dim sousligne As String
+        Dim parties() As String
+        Dim ligne As String
         Dim s As String
 
         ' Any exception, such as a missing or unreadable file, is shown in a message box, and the
         ' function returns the state reached so far.
         Try
-            For Each sousligne In IO.File.ReadAllLines(fichierlangue)
+            For Each ligne In IO.File.ReadAllLines(fichierlangue)
                 ' Lines have the form "number=text". Text containing "=" gives more than two parts
                 ' and the line is skipped. Indices absent from the file keep their current
                 ' strings.
-                ligne = sousligne.Split("="c)
-                If ligne.Length = 2 And IsNumeric(ligne(0)) Then
+                parties = ligne.Split("="c)
+                If parties.Length = 2 And IsNumeric(parties(0)) Then
                     ' Spaces and then double quotes are trimmed, so 12 = "load picture(s)" stores
                     ' load picture(s). An index outside ch raises an error that stops the loop:
                     ' earlier lines stay applied, Traduction is skipped and the result may still
                     ' be 1.
-                    ch(CShort(ligne(0))) = ligne(1).Trim(" "c).Trim(Chr(34))
+                    ch(CShort(parties(0))) = parties(1).Trim(" "c).Trim(Chr(34))
                     reussite = 1
                 End If
             Next

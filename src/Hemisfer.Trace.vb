@@ -6,14 +6,6 @@ Imports System.Drawing.Imaging
 Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
-'variables des chaînes de caractères
-
-'variables des contrôles
-
-'variables des images
-
-'variables du ciel
-
 ''''''''''''''''''''''''''''''''''''''''''
 'FONCTIONS GRAPHIQUES
 ''''''''''''''''''''''''''''''''''''''''''
@@ -421,8 +413,7 @@ Partial Public Class Hemisfer
 
     Private Sub InfoBulle(ByVal sender As Object, _
     ByVal e As MouseEventArgs) Handles Cadre.MouseMove
-        ' This local da hides the field da, so grid spacing is untouched here.
-        Dim da, dec As Single, clr As Color
+        Dim zen, dec As Single, clr As Color
         Dim act, ax, ay, px, py As Single
         Dim ipx, ipy As Integer, s As String = ""
         If nbimages < 1 Then Exit Sub
@@ -437,14 +428,14 @@ Partial Public Class Hemisfer
             act = Sqrt(ax ^ 2 + ay ^ 2) / rc
             ' Outside the rc circle s stays empty, which clears the tooltip.
             If act < 1 Then
-                da = Degres(obj.Inclinaison(act))
+                zen = Degres(obj.Inclinaison(act))
                 ' Adding 720 keeps the sum positive before Mod. VB's Mod keeps the sign of the
                 ' dividend, so a negative bearing would otherwise stay negative.
                 dec = Degres(AnglePolaire(ax, ay, 2)) - magn + declin + 720
                 dec = dec Mod 360
                 clr = CouleurPixel(ipx, ipy)
                 s = "(" & Format(ipx, "0") & ";" & Format(ipy, "0") & _
-                ") : (" & Format(da, "0.0°") & ";" & _
+                ") : (" & Format(zen, "0.0°") & ";" & _
                 Format(dec, "0.0°") & ") : (" & _
                 Format(clr.R, "0") & ";" & Format(clr.G, "0") & ";" & _
                 Format(clr.B, "0") & ")"
@@ -475,7 +466,7 @@ Partial Public Class Hemisfer
             .FileName = fichier
             .FilterIndex = 1
         End With
-        Dim fn As String, i As Integer, x As Imaging.ImageFormat, _
+        Dim fn As String, i As Integer, formatimg As Imaging.ImageFormat, _
         s As String
 
         'nom de fichier et format demandés
@@ -487,51 +478,51 @@ Partial Public Class Hemisfer
             s = LCase(Microsoft.VisualBasic.Right(fn, Len(fn) - i))
             Select Case s
                 Case "bmp"
-                    x = ImageFormat.Bmp
+                    formatimg = ImageFormat.Bmp
                 Case "gif"
-                    x = ImageFormat.Gif
+                    formatimg = ImageFormat.Gif
                 Case "jpg", "jpeg"
-                    x = ImageFormat.Jpeg
+                    formatimg = ImageFormat.Jpeg
                 Case "png"
-                    x = ImageFormat.Png
+                    formatimg = ImageFormat.Png
                 Case "tif", "tiff"
-                    x = ImageFormat.Tiff
+                    formatimg = ImageFormat.Tiff
                 Case Else
                     ' Without the GIF filter, the filters after BMP move up by one.
                     Select Case DlgSauver.FilterIndex + IIf(modeaff >= 3 And DlgSauver.FilterIndex > 2, 1, 0)
                         Case 1
-                            x = ImageFormat.Jpeg
+                            formatimg = ImageFormat.Jpeg
                         Case 2
-                            x = ImageFormat.Bmp
+                            formatimg = ImageFormat.Bmp
                         Case 3
-                            x = ImageFormat.Gif
+                            formatimg = ImageFormat.Gif
                         Case 5
-                            x = ImageFormat.Tiff
+                            formatimg = ImageFormat.Tiff
                         Case Else
-                            x = ImageFormat.Png
+                            formatimg = ImageFormat.Png
                     End Select
             End Select
 
             'sauvegarde
             If modeaff = typeimg Then
-                dib.Save(fn, x)
+                dib.Save(fn, formatimg)
             Else 'copier mémoire
                 If bpp > 16 Then pixformat = dibgris.PixelFormat _
                 Else pixformat = dib.PixelFormat
                 Dim rect As New Rectangle(0, 0, taille.Width, _
                 taille.Height), bd As BitmapData
-                Dim i2 As New Bitmap(taille.Width, taille.Height, _
+                Dim copie As New Bitmap(taille.Width, taille.Height, _
                 pixformat)
-                bd = i2.LockBits(rect, ImageLockMode.WriteOnly, _
+                bd = copie.LockBits(rect, ImageLockMode.WriteOnly, _
                 pixformat)
                 Marshal.Copy(octets, 0, bd.Scan0, octets.Length)
-                i2.UnlockBits(bd)
+                copie.UnlockBits(bd)
                 ' Mode 1 gets the grey palette and other modes get palnb.
-                If modeaff = 1 Then i2.Palette = palgris _
-                Else i2.Palette = palnb
-                i2.Save(fn, x)
-                i2.Dispose()
-                i2 = Nothing
+                If modeaff = 1 Then copie.Palette = palgris _
+                Else copie.Palette = palnb
+                copie.Save(fn, formatimg)
+                copie.Dispose()
+                copie = Nothing
             End If
         End If
     End Sub

@@ -9,49 +9,6 @@ Partial Public Class Hemisfer
 
     '------------------------------------------------
 
-    '--- Variables générales ---
-
-    ' formulaire principal
-
-    ' fichier
-
-    ' taille et cadrage
-
-    ' palette et objectif
-
-    ' géométrie
-
-    ' expression de la géométrie
-    'vaut 0 pour affichage complet, 1 pour plan, 2 pour polaire
-
-    ' echelle
-
-    ' lumière
-
-    ' mise en noir et blanc
-
-    ' valeur du seuil (0 à 255: en luminosité, puis R&C ou N&H)
-
-    ' mode de sélection (0: manuel, 1: automatique global, 2: automatique par anneau)
-
-    ' méthode de calcul du seuil (0: noir & hgorizon, 1: rouge & ciel)
-
-    ' site et date
-
-    ' position des axes
-
-    ' Solaire, lune, temps et zodiaque (Meuss)
-
-    ' ombres portées
-    ' extension (*.*)des fichier associés (rechercher à la première image utile)
-
-
-#Region " Code généré par le Concepteur Windows Form "
-
-#End Region
-
-    '------------------------------------------------
-
     '--- Routines générales ---
 
     ' choix du nom du fichier de paramètres

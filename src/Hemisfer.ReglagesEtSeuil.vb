@@ -5,20 +5,6 @@ Imports System.ComponentModel
 Partial Public Class Hemisfer
    Inherits Form
 
-   ' 16 (noir et blanc, 16 couleurs) ou 24 (couleur vraie)
-
-   ' Voute céleste sont calculés
-
-   ' à la largeur des anneaux
-
-   ' 0 et 1 = noir et blanc et gris, 2 = wysiwyg ou couleur spéciale
-   ' Valeur positive : zoom
-
-   ' l'autre et afficher les images à la taille de la fenêtre d'affichage
-
-   ' sont transformés en blanc
-   ' sont calculés (inclus)
-
 #Region "Photos suivante et dernière"
 
    Private Sub Suivant() Handles MnuSuivant.Click, BtnSuivant.Click

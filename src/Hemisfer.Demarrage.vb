@@ -17,10 +17,10 @@ Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
     Private Sub Initialiser() Handles MyBase.Load
-        Dim monProcess As OperatingSystem = Environment.OSVersion  'Détermine le système en fonction
+        Dim systeme As OperatingSystem = Environment.OSVersion  'Détermine le système en fonction
         ' A major version above 5 is Windows Vista or later, where ordrexp is switched off.
         ' Earlier systems keep its default.
-        If monProcess.Platform = PlatformID.Win32NT AndAlso monProcess.Version.Major > 5 Then
+        If systeme.Platform = PlatformID.Win32NT AndAlso systeme.Version.Major > 5 Then
             ordrexp = False
         End If
 
@@ -226,8 +226,8 @@ Partial Public Class Hemisfer
             ' version and the stored newversion.
             texte = hk.GetValue("newversion", "0") : versiona = Max(version, EnSimple(texte))
             If versiond > versiona Then 'Si une version est disponible sur Internet
-                Dim str As String = MajIn(ch(380)) & ": " & versiond & vbCrLf & MajIn(ch(381)) & vbCrLf & "(https://www.zalrirex.example/hemisfer/download.php)"
-                If MsgBox(str, MsgBoxStyle.YesNo, "Hemisfer " & versiond) = MsgBoxResult.Yes Then
+                Dim message As String = MajIn(ch(380)) & ": " & versiond & vbCrLf & MajIn(ch(381)) & vbCrLf & "(https://www.zalrirex.example/hemisfer/download.php)"
+                If MsgBox(message, MsgBoxStyle.YesNo, "Hemisfer " & versiond) = MsgBoxResult.Yes Then
                     AppelUrl("Download.url", "https://www.zalrirex.example/hemisfer/download.php")
                 End If
             End If
@@ -269,7 +269,6 @@ Partial Public Class Hemisfer
     ''' them.
     ''' </summary>
     Private Sub Activer()
-        Dim ressources As New System.ComponentModel.ComponentResourceManager(GetType(Hemisfer))
         BtnOuvrir.Enabled = True : BtnParam.Enabled = True : MnuOuvrir.Enabled = True : MnuParam.Enabled = True
         ' The colour view needs typeimg above 1 and the grey view needs typeimg above 0.
         BtnCouleurs.Enabled = nbimages > 0 And typeimg > 1
