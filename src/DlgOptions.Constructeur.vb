@@ -3,8 +3,6 @@ Imports System.Windows.Forms.DialogResult
 Partial Public Class DlgOptions
     Inherits System.Windows.Forms.Form
 
-    'Requise par le Concepteur Windows Form
-
     Private affichergris As Boolean = False
     Private blocage As Boolean = False
     Private sites As New List(Of SitePh)

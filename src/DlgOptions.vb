@@ -294,13 +294,4 @@ Partial Public Class DlgOptions
     '-----------------------------------------------------------------------------------
     'Déclarations des variables pour les divers menus
     Private fichiers() As String 'liste des fichiers à ouvrir
-    '-----------------------------------------------------------------------------------
-    'Déclarations des variables pour la gestion des sites
-    '------------------------------------------------------------------------------------
-    'Déclarations des variables pour la gestion des objectifs et arbres
-    '-----------------------------------------------------------------------------------
-    'Déclarations de variables pour stocker des étendues de grandeurs
-    '-----------------------------------------------------------------------------------
-    'Déclarations pour aides affichées dans la barre d'état
-    '------------------------------------------------------------------------------------
 End Class
