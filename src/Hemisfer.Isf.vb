@@ -1007,14 +1007,12 @@ Partial Public Class Hemisfer
     End Function
     Private Function SepAp(ByVal source As String, ByVal sep As String, ByVal taille As Short) As String
         'à l'intérieur d'un tableau, entoure une chaîne d'un même string pour aider à la lecture
-        source = Rempl(source, sep, taille)
-        Return source & sep
+        Return Rempl(source, sep, taille) & sep
     End Function
 
     Private Function SepAv(ByVal source As String, ByVal sep As String, ByVal taille As Short) As String
         'à l'intérieur d'un tableau, entoure une chaîne d'un même string pour aider à la lecture
-        source = Rempl(source, sep, taille)
-        Return sep & source
+        Return sep & Rempl(source, sep, taille)
     End Function
 
     Private Function Rempl(ByVal source As String, ByVal sep As String, ByVal taille As Short) As String

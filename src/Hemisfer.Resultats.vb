@@ -1,15 +1,6 @@
 Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
-    '-----------------------------données nécessaires au seuillage et à la binarisation
-    '-----------------------------------------------------------------------------------
-    '-----------------------------------------------------------------------------------
-    '------------------------données servant au calcul de l'ISF
-    '-------------------------données résultats cumulés
-    '-------------------------données servant a la projection spherique et a la psf
-    '---------------------données d'impression
-    '------------------------------------------------------données d'erreur
-
     '-------------------------------------------------------------------------------
     Private Function BlocEnteteA(ByVal numero As Integer, ByVal s As String) As String
         Dim enteteligne As String
