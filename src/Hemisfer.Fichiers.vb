@@ -9,12 +9,6 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class Hemisfer
     Inherits System.Windows.Forms.Form
 
-    'If coulfixe=False, poids extraits de l'image
-    '     seuil(0) utilisé en modeseuil=0 on 1 ou en modeseuil<2
-    '                              de départ pour le seuil automatique
-    'True si le seuil a été calculé automatiquement
-
-
 #Region " Charge les fichiers d'images "
 
     ''' <summary>
