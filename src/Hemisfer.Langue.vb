@@ -644,13 +644,15 @@ Partial Public Class Hemisfer
 
             Dim liste As Specialized.StringCollection = d.GetFileDropList()
             fichier = liste(0)
+            ' The first dropped file decides the kind of the whole drop, and its folder becomes
+            ' the only accepted one. When its extension is in neither list, nothing is loaded and
+            ' the loaded set and the controls stay as they were.
+            If Not extsPar.Contains(IO.Path.GetExtension(fichier).ToLower) AndAlso _
+            Not extsImg.Contains(IO.Path.GetExtension(fichier).ToLower) Then Exit Sub
 
             dossierpar = IO.Path.GetDirectoryName(fichier) 'Fichier image choisi
 
             nbimages = 0
-            ' The first dropped file decides the kind of the whole drop, and its folder becomes
-            ' the only accepted one. When its extension is in neither list, nothing is loaded and
-            ' the controls stay as they were.
             If extsPar.Contains(IO.Path.GetExtension(fichier).ToLower) Then
                 'Le fichier regroupe les parametres
                 ReDim ensemblepar(liste.Count)

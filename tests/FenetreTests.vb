@@ -38,6 +38,8 @@ Public Class FenetreTests
         Assert.Equal("1 / 3", f.TxtNumero.Text)
         Assert.StartsWith("200 x 200 x ", f.TxtTaille.Text)
         Assert.NotNull(f.Cadre.Image)
+        Dim note As String = Dossier(0) & "note.txt"
+        IO.File.WriteAllText(note, "texte") : Deposer(f, note)
         f.BtnSuivant.PerformClick() : Assert.Equal("2 / 3", f.TxtNumero.Text)
         f.MnuDernier.PerformClick() : Assert.Equal("3 / 3", f.TxtNumero.Text)
         f.BtnPreced.PerformClick() : Assert.Equal("2 / 3", f.TxtNumero.Text)
