@@ -763,7 +763,7 @@ suivx1s:
             cardinh(0, y) += cardinh(n, y)
          Next
 
-         gradnh(y) = grad(0, y) / cardinh(0, y)
+         If cardinh(0, y) > 0 Then gradnh(y) = grad(0, y) / cardinh(0, y) Else gradnh(y) = 0
 
       Next
 

@@ -274,14 +274,20 @@ Public Class FenetreTests
         Assert.True(h.Visible)
         Assert.True(f.histocalc > 0)
         Assert.True(f.histo(0, 255, 0) + f.histo(0, 0, 0) < f.histo(4, 0, 0) + 40000)
-        Assert.NotNull(Rendu(h))
+        Assert.NotNull(Rendu(h.BteHisto))
         f.histo = New Integer(4, 255, 10) {}
-        Assert.NotNull(Rendu(h))
+        Assert.NotNull(Rendu(h.BteHisto))
         h.Close()
         'Une pente plus forte écarte les fréquences des anneaux qui la dépassent
         Dim calcules As Short = f.histocalc
         f.NumPente.Value = 40
         Assert.Equal(CShort(Math.Min(calcules, Math.Floor(50 / f.da))), f.histocalc)
+        'Après un seuil N&H, la courbe des gradients moyens se dessine avec les fréquences
+        f = Fenetre() : Deposer(f, d & "photo0.png")
+        f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
+        f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
+        Assert.NotNull(Rendu(h.BteHisto))
+        h.Close()
     End Sub
 
     <Fact>
