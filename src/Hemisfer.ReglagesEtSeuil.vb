@@ -545,9 +545,9 @@ Partial Public Class Hemisfer
          nab = na
       End If
 
-      ' With façades, the ring count covers the full 90°, rounded up. For example, da = 7 gives 13
-      ' and da = 10 gives 9.
-      If calclum Then nab = CShort(Ceiling(90 / da))
+      ' With façades, the ring count covers the full 90°, rounded up, within the lens angle that rr
+      ' covers. For example, da = 7 gives 13 and da = 10 gives 9.
+      If calclum Then nab = CShort(Ceiling(Min(90, obj.angle) / da))
 
       ReDim seuil(nab)
 

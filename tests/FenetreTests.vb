@@ -261,6 +261,12 @@ Public Class FenetreTests
         Assert.Matches("^\d+ \(N&H\)$", f.TxtSeuil.Text)
         Assert.InRange(f.seuil(0), 50, 215)
         Assert.True(f.palnbcalc)
+        'Avec la lumière, un objectif de moins de 90° ne donne que les anneaux qu'il couvre
+        f = Fenetre() : Deposer(f, d & "photo0.png")
+        f.obj = New Global.Hemisfer.Objectif({"étroit", "", "60", "0", "0.9549"})
+        f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
+        Assert.True(f.calclum And f.seuilcalc)
+        Assert.Equal(4, UBound(f.seuil))
     End Sub
 
     <Fact>
