@@ -39,7 +39,8 @@ Public Class Histogr
         ' rather than just outside the box.
         dimens.Height -= 1
         'Seuil et courbe de réhaussement des couleurs
-        If Hemisfer.seuilcalc And Hemisfer.methseuil = 0 Then
+        ' A picture with no brightness change leaves gradmax at 0: there is no curve to scale.
+        If Hemisfer.seuilcalc And Hemisfer.methseuil = 0 And Hemisfer.gradmax > 0 Then
             If SelYLin.Checked Then
                 fy = dimens.Height * (1 - Hemisfer.gradnh(1) / Hemisfer.gradmax)
             Else

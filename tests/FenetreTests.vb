@@ -294,6 +294,15 @@ Public Class FenetreTests
         f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
         Assert.NotNull(Rendu(h.BteHisto))
         h.Close()
+        '... et sur une image d'un seul gris, où aucun gradient ne donne l'échelle de la courbe
+        Using b As New Bitmap(100, 100, PixelFormat.Format24bppRgb), g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.Gray) : b.Save(d & "gris.png", ImageFormat.Png)
+        End Using
+        f = Fenetre() : Deposer(f, d & "gris.png")
+        f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
+        f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
+        Assert.NotNull(Rendu(h.BteHisto))
+        h.Close()
     End Sub
 
     <Fact>
