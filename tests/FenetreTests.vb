@@ -288,21 +288,18 @@ Public Class FenetreTests
         Dim calcules As Short = f.histocalc
         f.NumPente.Value = 40
         Assert.Equal(CShort(Math.Min(calcules, Math.Floor(50 / f.da))), f.histocalc)
-        'Après un seuil N&H, la courbe des gradients moyens se dessine avec les fréquences
-        f = Fenetre() : Deposer(f, d & "photo0.png")
-        f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
-        f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
-        Assert.NotNull(Rendu(h.BteHisto))
-        h.Close()
-        '... et sur une image d'un seul gris, où aucun gradient ne donne l'échelle de la courbe
+        'Après un seuil N&H, la courbe des gradients moyens se dessine avec les fréquences, et sans
+        'elle sur une image d'un seul gris, où aucun gradient ne donne l'échelle de la courbe
         Using b As New Bitmap(100, 100, PixelFormat.Format24bppRgb), g As Graphics = Graphics.FromImage(b)
             g.Clear(Color.Gray) : b.Save(d & "gris.png", ImageFormat.Png)
         End Using
-        f = Fenetre() : Deposer(f, d & "gris.png")
-        f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
-        f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
-        Assert.NotNull(Rendu(h.BteHisto))
-        h.Close()
+        For Each photo As String In {"photo0.png", "gris.png"}
+            f = Fenetre() : Deposer(f, d & photo)
+            f.modeseuil = 2 : Appel(f, "Activer") : f.BtnCalcSeuil.PerformClick()
+            f.MnuFreq.PerformClick() : h = Global.Hemisfer.My.MyProject.Forms.Histogr
+            Assert.NotNull(Rendu(h.BteHisto))
+            h.Close()
+        Next
     End Sub
 
     <Fact>
